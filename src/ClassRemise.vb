@@ -1,0 +1,38 @@
+Imports Microsoft.Office.Interop
+
+Public Class ClassRemise
+
+    Public Shared Function editeRemise(ByVal dts_cheques As DataSet, ByVal _periode As String) As Boolean
+
+        Dim clw As New ClassWord
+
+        Dim modele As String = settings.GetDocumentFileNameModel("remise")
+
+        Try
+
+            ' The row count becomes text for the bookmark.
+            Dim nbcheque As String = dts_cheques.Tables(0).Rows.Count
+            clw.OuvrirFichier(modele)
+            clw.AtteindreSignet("nombre_cheque", nbcheque)
+            clw.AtteindreSignet("periode", _periode)
+            clw.AtteindreSignet("reference", ClassVelriNix.GetReference)
+            ' Keeps the first ten characters, which removes the time that Date.ToString appends.
+            clw.AtteindreSignet("date", "Générée le " + Now.Date.ToString.Substring(0, 10))
+            clw.CreerTableauRemise("brouillard", dts_cheques)
+
+
+            ' The reference becomes the file name, and the folder is opened after saving.
+            clw.Sauver(ClassVelriNix.GetPathRemise() + ClassVelriNix.GetReference)
+            Process.Start(ClassVelriNix.GetPathRemise())
+
+            Return True
+        Catch ex As Exception
+            ' Any failure while building the document shows the full exception and returns False.
+            langue.message(ex.ToString, MsgBoxStyle.Critical)
+            Return False
+        End Try
+
+    End Function
+
+ 
+End Class

@@ -1,0 +1,4 @@
+Partial Class ensemble
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -11,7 +11,7 @@ Public Class CalClicRDV
     Private Shared groupid As String = settings.GetValue_settings("clicRDV_groupid")
     Private Shared calendarid As String = settings.GetValue_settings("clicRDV_calendarid")
  
-    Private Shared baseUrl As String = "https://www.clicrdv.com/api/v1"
+    Private Shared baseUrl As String = My.Settings.urlClicRDV
 
     Public Shared Sub Initialize()
         apikey = settings.GetValue_settings("clicRDV_APIKey")

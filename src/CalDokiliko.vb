@@ -80,7 +80,7 @@ Public Class CalDokiliko
 
         End If
 
-        Dim httpRequest As HttpWebRequest = TryCast(WebRequest.Create("https://api.dokiliko.com/doctors/appointments?doctorId=" _
+        Dim httpRequest As HttpWebRequest = TryCast(WebRequest.Create(My.Settings.urlDokiliko & "?doctorId=" _
                                         & doctor_ID _
                                         & "&practiceId=" _
                                         & practice_ID _

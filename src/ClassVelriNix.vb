@@ -62,12 +62,12 @@ Public Class ClassVelriNix
 #Region "ULR DE VELRINIX"
 
     ' Site dynamique VelriNix (marketing)
-    Public Shared siteweb As String = "http://www.logiciel-cabinet.example/~velrinix/"
+    Public Shared siteweb As String = My.Settings.siteweb
 
     ' Questionnaire
-    Public Shared urlQuestionnaire As String = "http://www.logiciel-cabinet.example/~pratiques/"  ' Requetes pour les questionnaires
+    Public Shared urlQuestionnaire As String = My.Settings.urlQuestionnaire  ' Requetes pour les questionnaires
 
-    Public Shared ActivationLicenceURL As String = "http://www.logiciel-cabinet.example/~velrinix/activation.php?cle="
+    Public Shared ActivationLicenceURL As String = siteweb & "activation.php?cle="
     Public Shared urlFAQ As String = "http://www.logiciel-cabinet.example/~velrinix/index.php?p=faq"
     Public Shared urlcgv As String = "http://www.logiciel-cabinet.example/~velrinix/index.php?p=cgv"
     Public Shared buyit As String = "http://www.logiciel-cabinet.example/~velrinix/achat.php"
@@ -325,11 +325,11 @@ Public Class ClassVelriNix
     Public Shared VelriNix_maj As Boolean = False
     Public Shared isWordInstalled As Boolean = False
 
-    Public Shared MyDocumentFolderResultXML As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\results.xml"
+    Public Shared MyDocumentFolderResultXML As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "results.xml")
 
 
-    Public Shared FichierLog As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\log.velrinix.txt"
-    Public Shared FichierMails As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\mails_patients_out.txt"
+    Public Shared FichierLog As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "log.velrinix.txt")
+    Public Shared FichierMails As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "mails_patients_out.txt")
 
     ' ADRESSES SMTP ENVOI MAIL
     Public Shared smtpadress As String = "auto-support@logiciel-cabinet.example"

@@ -140,8 +140,8 @@ Partial Public Class ensemble
         '******************************************
         '******************************************
 
-        TSC_annee.Items.Add(label(448))
-        TSC_annee.Items.Add(label(449))
+        TSC_annee.Items.Add(langue.label(448))
+        TSC_annee.Items.Add(langue.label(449))
         Choix_date1.Enabled = False
         Choix_date2.Enabled = False
 
@@ -180,7 +180,7 @@ Partial Public Class ensemble
         dts = SQL.connex(strSQLquery)
         ' Index 0 is this label(448) entry, so SelectedIndex = 0 below starts with it selected
         ' rather than a real payment type.
-        TSComboTypePaiement.Items.Add(label(448))
+        TSComboTypePaiement.Items.Add(langue.label(448))
         For Each table As DataTable In dts.Tables
             k = 0
             For Each row As DataRow In table.Rows

@@ -136,7 +136,7 @@ Public Class Form_CleanFA
                 DataGridView1.DataSource = DS1.Tables(0)
             Catch ex As Exception
                 MsgBox("Oups, une erreur est survenue. Consulter le journal." & ErrorToString)
-                log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetOldPatient.")
+                ClassVelriNix.log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetOldPatient.")
                 Return False
             End Try
             For i = 0 To DataGridView1.Rows.Count - 1
@@ -164,7 +164,7 @@ Public Class Form_CleanFA
             Return True
         Catch ex As Exception
             MsgBox("Oups, une erreur est survenue. Consulter le journal." & ErrorToString)
-            log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetOldPatient.")
+            ClassVelriNix.log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetOldPatient.")
             Return False
         End Try
     End Function
@@ -224,7 +224,7 @@ Public Class Form_CleanFA
                 DataGridView1.DataSource = DS1.Tables(0)
             Catch ex As Exception
                 MsgBox("Oups, une erreur est survenue. Consulter le journal." & ErrorToString)
-                log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetOldPatient.")
+                ClassVelriNix.log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetOldPatient.")
             End Try
 
             For i = 0 To DataGridView1.Rows.Count - 1
@@ -249,8 +249,8 @@ Public Class Form_CleanFA
             Return True
         Catch ex As Exception
             MsgBox("Oups, une erreur est survenue. Consulter le journal." & ErrorToString)
-            log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetLostPatient.")
-            log("Erreur dans GetLostPatient : " + ex.Message)
+            ClassVelriNix.log("Une erreur de type <" & ErrorToString() & "> est survenue dans la fonction GetLostPatient.")
+            ClassVelriNix.log("Erreur dans GetLostPatient : " + ex.Message)
             Consultations.ProgressBarConsultation.Visible = False
             Return False
         End Try

@@ -103,8 +103,8 @@ Public Class MailSupport
             Dim _Message As New MailMessage 'On instancie un objet MailMessage qui sera notre message
             _Smtp.Credentials = New NetworkCredential(_smtpadress, _smtppassw) 'On authent notre client
 
-            _Smtp.Port = 587 'Sur le port 587 (SMTP)
-            _Smtp.Host = "mail.infomaniak.ch"
+            _Smtp.Port = My.Settings.smtpPort 'Sur le port 587 (SMTP)
+            _Smtp.Host = My.Settings.smtpHost
             _Smtp.EnableSsl = True 'On utilise SSL
 
             _Message.From = New System.Net.Mail.MailAddress(My.Settings.emailclient) 'On introduit l'email de l'expéditeur
@@ -179,7 +179,7 @@ Public Class MailSupport
                 _body2nd += "Date de dernière sauvegarde : " + CStr(My.Settings.LastDateBackup) + "." + line_
                 _body2nd += "Chemin de la dernière sauvegarde : " + My.Settings.LastFolderBackup + "." + line_
 
-                Dim resultCheck As Integer = CheckBDD(False)
+                Dim resultCheck As Integer = BddVerif.CheckBDD(False)
                 Select Case resultCheck
                     Case 3 ' Impossible de construire Chaine de connx
                         _body2nd += "Erreur de construction de la chaine."
@@ -202,7 +202,7 @@ Public Class MailSupport
                 End Select
                 _body2nd += line_
 
-                If Not version8() Then
+                If Not BddVerif.version8() Then
                     _body2nd += "/!\ La base n'est pas à jour de la version 8 (consultez le log)." + line_
                 Else
                     _body2nd += "La base est à jour de la version 8." + line_
@@ -342,7 +342,7 @@ Public Class MailSupport
         End If
         str += line
 
-        str += "Nom du produit : VelriNix " + version + "." + line
+        str += "Nom du produit : VelriNix " + ClassVelriNix.Version + "." + line
         str += "Dernière version disponible en ligne : VelriNix " + My.Settings.Version + "." + line
         str += "#Licence " + My.Settings.Cle + "." + line
         str += line
@@ -477,11 +477,11 @@ Public Class MailSupport
     Shared Function OfficeVersion(ByVal sNameApp As String) As Array
         Try
             Dim ListeVersionRegistre As ArrayList = New ArrayList()
-            Dim LocalRegistryKey As Win32.RegistryKey
+            Dim LocalRegistryKey As Microsoft.Win32.RegistryKey
 
             For iVersion As Integer = 10 To 20
 
-                LocalRegistryKey = Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\Office\" + iVersion.ToString + ".0\" + sNameApp, False)
+                LocalRegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\Office\" + iVersion.ToString + ".0\" + sNameApp, False)
                 If LocalRegistryKey Is Nothing Then
                     ListeVersionRegistre.Add("Absent")
                 Else

@@ -33,7 +33,7 @@ Public Class NewRow
 
         ' Single quotes are doubled inside the SQL literals, so a label like d'eau is written as
         ' 'd''eau'.
-        connex("INSERT into Origines (CodeOrigine,LibelleOrigine) SELECT '" + Me.txtCode.Text.Replace("'", "''") + "','" + Me.txtLabel.Text.Replace("'", "''") + "';")
+        SQL.connex("INSERT into Origines (CodeOrigine,LibelleOrigine) SELECT '" + Me.txtCode.Text.Replace("'", "''") + "','" + Me.txtLabel.Text.Replace("'", "''") + "';")
         ListeManager.LoadData()
         Me.Close()
     End Sub

@@ -57,13 +57,13 @@ Public NotInheritable Class PrintBox
 
         ' The patient query must return a row; Rows(0) throws if the ID does not exist.
         SQL = "select * from PatientNew where PatientID=" & PatientID.ToString & ";"
-        ds = VelriNix.SQL.connex(SQL)
+        ds = Global.VelriNix.SQL.connex(SQL)
 
-        Dim ds2 As DataSet = VelriNix.SQL.connex("select * From ConsultationNew WHERE PatientID=" & PatientID.ToString & ";")
+        Dim ds2 As DataSet = Global.VelriNix.SQL.connex("select * From ConsultationNew WHERE PatientID=" & PatientID.ToString & ";")
 
         AGE = ClassVelriNix.calcul_age(ds.Tables(0).Rows(0).Item("DateNaiss"))
 
-        Dim DATEIMPRESSION As String = Day(Now).ToString & "/" & Month(Now).ToString & "/" & Year(Now).ToString
+        Dim DATEIMPRESSION As String = DateAndTime.Day(Now).ToString & "/" & Month(Now).ToString & "/" & Year(Now).ToString
 
         TEXTE = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036{\fonttbl{\f0\fswiss\fcharset0 Arial;}{\f1\fswiss\fprq2\fcharset0 Calibri;}}" & "\viewkind4\uc1\pard\f0\fs20\par" & "\pard\sa200\sl276\slmult1\qc\f1\fs24 " & "NOTE DE SEANCE DE "
         ' ToString(0) takes the first character, so only the surname initial is printed; an empty
@@ -227,7 +227,7 @@ Public NotInheritable Class PrintBox
 
             ' Newest first, so the first N rows are the most recent sessions.
             SQL = "SELECT DateConsult,Observations, ProchSceance, RemTarif, TypePaie FROM ConsultationNew where PatientID=" & PatientID.ToString & " order by DateConsult desc;"
-            ds = VelriNix.SQL.connex(SQL)
+            ds = Global.VelriNix.SQL.connex(SQL)
             TMPtable = ds.Tables(0)
             nbrows = TMPtable.Rows.Count
 

@@ -87,7 +87,7 @@ Public Class SQL
                 Return False
             End If
             Dim nameFile As String
-            nameFile = filePath.Substring(InStrRev(filePath, "\"), filePath.Length - InStrRev(filePath, "\"))
+            nameFile = IO.Path.GetFileName(filePath)
             filePath = filePath.Substring(0, filePath.Length - nameFile.Length)
             nameFile = nameFile.Substring(0, nameFile.Length - 4) ' ".mdb"
             Dim cheminBDDM As String = filePath & nameFile & "_zip.mdb"

@@ -28,8 +28,8 @@ Public Class Started
         ' "c:\VelriNix\licence.txt".
         Dim cheminInstallVelriNix As String = System.Environment.GetCommandLineArgs(0)
         'cheminInstallVelriNix rempli : "c:\VelriNix"
-        cheminInstallVelriNix = cheminInstallVelriNix.Substring(0, cheminInstallVelriNix.LastIndexOf("\"c))
-        Dim DPI_LICENCE As String = cheminInstallVelriNix & "\licence.txt"
+        cheminInstallVelriNix = IO.Path.GetDirectoryName(cheminInstallVelriNix)
+        Dim DPI_LICENCE As String = IO.Path.Combine(cheminInstallVelriNix, "licence.txt")
 
         Panel1_CGU.Dock = DockStyle.Fill 'agrandi le panel1 pour qu'il remplisse tout l'espace
         Label_panel.Visible = False
@@ -203,7 +203,7 @@ Public Class Started
         'cheminInstallVelriNix avec l'exe
         Dim cheminInstallVelriNix As String = System.Environment.GetCommandLineArgs(0)
         'cheminInstallVelriNix rempli : "c:\VelriNix\VelriNix.exe"
-        cheminInstallVelriNix = cheminInstallVelriNix.Substring(0, cheminInstallVelriNix.LastIndexOf("\"c))
+        cheminInstallVelriNix = IO.Path.GetDirectoryName(cheminInstallVelriNix)
         fichierSource = cheminInstallVelriNix & "\" & fichierCrypte
         Try
             If My.Computer.FileSystem.FileExists(fichierSource) Then

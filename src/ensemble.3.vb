@@ -198,7 +198,7 @@ Partial Public Class ensemble
 
         Sql_Filtre = Genese_SQL(id) 'EXCEPTIONEL AFFICHAGE DIRECTION UN ID
         If Sql_Filtre = "" Then Exit Sub
-        dts_Filtre = connex(Sql_Filtre)
+        dts_Filtre = SQL.connex(Sql_Filtre)
         P_format_datagrille(dts_Filtre)
         ' Stat_recherche replaces the label text, so the criteria can only be appended after it
         ' runs.
@@ -228,13 +228,13 @@ Partial Public Class ensemble
 
         ' Any entry other than the label(448) and label(449) items is taken as a year number and
         ' placed directly into the SQL.
-        If TSC_annee.SelectedItem.ToString <> label(448) And TSC_annee.SelectedItem.ToString <> label(449) Then
+        If TSC_annee.SelectedItem.ToString <> langue.label(448) And TSC_annee.SelectedItem.ToString <> langue.label(449) Then
             sql_where &= " and year(DateConsult) = " & TSC_annee.SelectedItem.ToString
             critere_de_choix &= " pour " & TSC_annee.SelectedItem.ToString
         End If
 
 
-        If TSC_annee.SelectedItem.ToString = label(449) Then
+        If TSC_annee.SelectedItem.ToString = langue.label(449) Then
 
             ' Year/month/day order inside # delimiters is the Access date literal form that is not
             ' read as day/month; 7 October 2017 becomes #2017/10/7#.
@@ -285,19 +285,19 @@ Partial Public Class ensemble
         End If
 
 
-        If TSC_annee.SelectedItem.ToString <> label(448) And TSC_annee.SelectedItem.ToString <> label(449) Then
+        If TSC_annee.SelectedItem.ToString <> langue.label(448) And TSC_annee.SelectedItem.ToString <> langue.label(449) Then
             sql &= " and year(DateConsult) = " & TSC_annee.SelectedItem.ToString
             critere_de_choix &= ", sur " & TSC_annee.SelectedItem.ToString
         End If
 
         'Pour le type de paiement
-        If TSComboTypePaiement.SelectedItem.ToString = label(448) Then
+        If TSComboTypePaiement.SelectedItem.ToString = langue.label(448) Then
             critere_de_choix &= ", tous les modes de paiement"
         Else
             ' The selected label is mapped to its TypePaie code. Rows(0) fails if no row carries
             ' that label.
             Dim sql_tppp As String = "select * from TypePaiement where LibelleTypePaie='" & Replace(TSComboTypePaiement.SelectedItem.ToString, "'", "''") & "'"
-            Dim dts_sql_tppp As System.Data.DataSet = connex(sql_tppp)
+            Dim dts_sql_tppp As System.Data.DataSet = Global.VelriNix.SQL.connex(sql_tppp)
             sql &= " and T.TypePaie = '" & Replace(dts_sql_tppp.Tables(0).Rows(0).Item("TypePaie").ToString, "'", "''") & "'"
 
             critere_de_choix &= ", mode de Paiement : " & TSComboTypePaiement.SelectedItem.ToString
@@ -305,7 +305,7 @@ Partial Public Class ensemble
 
 
         'cas interval d'année
-        If TSC_annee.SelectedItem.ToString = label(449) Then
+        If TSC_annee.SelectedItem.ToString = langue.label(449) Then
 
             Dim chaine_date1 As String = Choix_date1.Value.Year & "/" & Choix_date1.Value.Month & "/" & Choix_date1.Value.Day
             Dim chaine_date2 As String = Choix_date2.Value.Year & "/" & Choix_date2.Value.Month & "/" & Choix_date2.Value.Day
@@ -324,7 +324,7 @@ Partial Public Class ensemble
     Private Sub TSC_annee_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSC_annee.SelectedIndexChanged
         ' The date pickers are active only for the interval entry, and Affichage checks their
         ' order only when they are active.
-        If TSC_annee.SelectedItem.ToString <> label(449) Then
+        If TSC_annee.SelectedItem.ToString <> langue.label(449) Then
             Choix_date1.Enabled = False
             Choix_date2.Enabled = False
         Else
@@ -338,21 +338,21 @@ Partial Public Class ensemble
     End Sub
 
     Private Sub displayLabel()
-        Text = label(338)
+        Text = langue.label(338)
 
-        Label2.Text = label(283)
-        Label3.Text = label(284)
+        Label2.Text = langue.label(283)
+        Label3.Text = langue.label(284)
 
-        TSB_quibox.ToolTipText = label(287)
+        TSB_quibox.ToolTipText = langue.label(287)
 
-        TSL_TypePaiement.Text = label(290)
+        TSL_TypePaiement.Text = langue.label(290)
 
-        Btn_Graph.Text = label(300)
-        Btn_Tableau.Text = label(301)
+        Btn_Graph.Text = langue.label(300)
+        Btn_Tableau.Text = langue.label(301)
 
 
-        TSB_ExportXLS.ToolTipText = label(307)
-        TSB_ExportQIF.ToolTipText = label(308)
+        TSB_ExportXLS.ToolTipText = langue.label(307)
+        TSB_ExportQIF.ToolTipText = langue.label(308)
 
         Lab_recherche_nb.Text = ""
         Lab_recherche_recette.Text = ""
@@ -405,7 +405,7 @@ Partial Public Class ensemble
             End If
 
             TSC_annee.SelectedItem = 1 'WE#15
-            MsgBox(label(457) & " (" & Format(Choix_date2.Value, "Short Date") & " - " & Format(Choix_date1.Value, "Short Date") & " )", MsgBoxStyle.Information, label(458))
+            MsgBox(langue.label(457) & " (" & Format(Choix_date2.Value, "Short Date") & " - " & Format(Choix_date1.Value, "Short Date") & " )", MsgBoxStyle.Information, langue.label(458))
 
         Else
             If MsgBox("J'utilise la dernière période enregistrée (du " & My.Settings.LastQif.Date.AddDays(1) & " à aujourd'hui) ? " & vbNewLine & "Si Non, j'utilise les filtres actuels.", MsgBoxStyle.YesNo, "Période d'exportation") = MsgBoxResult.Yes Then
@@ -455,7 +455,7 @@ Partial Public Class ensemble
                 'Exportation en .DocX, une remise de chèques par période.
                 If My.Settings.ExportationRemise Then
                     Dim periode As String = Format(Choix_date2.Value, "Short Date") & " au " & Format(Choix_date1.Value, "Short Date")
-                    If editeRemise(dts_Filtre, periode) Then
+                    If ClassRemise.editeRemise(dts_Filtre, periode) Then
                         'ok.
                         ValidateExport = True
                     Else
@@ -496,7 +496,7 @@ Partial Public Class ensemble
     End Sub
 
     Private Function AskLivre() As Boolean
-        Dim reponse As MsgBoxResult = MsgBox(label(459), MsgBoxStyle.YesNo, label(460))
+        Dim reponse As MsgBoxResult = MsgBox(langue.label(459), MsgBoxStyle.YesNo, langue.label(460))
         If reponse = MsgBoxResult.Yes Then
             Return True
         End If

@@ -11,7 +11,7 @@ Partial Public Class ensemble
         Dim patientID As String
 
         Dim ccpt As String
-        Dim i As Integer = VelriNix.ensemble.ComboBoxStatAn.SelectedItem
+        Dim i As Integer = Global.VelriNix.ensemble.ComboBoxStatAn.SelectedItem
         If i <> 0 Then
             ccpt = " year(DatePremConsult) >= " + i.ToString
         Else
@@ -23,7 +23,7 @@ Partial Public Class ensemble
             Return False
         End If
 
-        With VelriNix.ensemble.DataGridViewStat
+        With Global.VelriNix.ensemble.DataGridViewStat
             .DataSource = Nothing
             .Rows.Clear()
             .Columns.Clear()
@@ -35,12 +35,12 @@ Partial Public Class ensemble
             .Columns.Add("Nbre de séances", "Nombre de séances")
 
 
-            With VelriNix.ensemble.ProgressBarStat
+            With Global.VelriNix.ensemble.ProgressBarStat
                 .Minimum = 0
                 .Maximum = dts.Tables(0).Rows.Count - 1
             End With
             For j = 0 To dts.Tables(0).Rows.Count - 1
-                VelriNix.ensemble.ProgressBarStat.Value = j
+                Global.VelriNix.ensemble.ProgressBarStat.Value = j
                 patientID = dts.Tables(0).Rows(j)(0).ToString
                 .Rows.Add(dts.Tables(0).Rows(j)(0).ToString, dts.Tables(0).Rows(j)(1).ToString, dts.Tables(0).Rows(j)(2).ToString.Substring(0, 10), lastConsult(patientID), nSeances(patientID))
             Next
@@ -449,7 +449,7 @@ Partial Public Class ensemble
 
     Private Sub ToolStripButton_caisse_Click(sender As Object, e As EventArgs) Handles ToolStripButton_caisse.Click
         If ClassVelriNix.AdvancedUser = False Then Exit Sub
-        VelriNix.caisse.Show()
+        Global.VelriNix.caisse.Show()
     End Sub
 
     Private Sub ToolStripButtonChart_Click(sender As Object, e As EventArgs) Handles ToolStripButtonChart.Click

@@ -33,7 +33,7 @@ Public Class frmMain
     'procédure de vérification de la licence ce doit se lancer à l'ouverture du logiciel sauf si déjà activé.
     Private Sub ProcedureActivation()
         ' Licence8 is shown only when licenceStatus() returns False.
-        If licenceStatus() = False Then
+        If velrinix.licenceStatus() = False Then
             Cursor = Cursors.WaitCursor
             Licence8.WindowState = FormWindowState.Normal
             Licence8.Show()
@@ -42,7 +42,7 @@ Public Class frmMain
     End Sub
     Private Sub Init()
         Consultations.MdiParent = Me
-        Consultations.Dock = DockStyle.Fill
+        ' No Dock here: under Mono a docked MDI child that is also maximized resizes itself forever.
         Consultations.WindowState = FormWindowState.Maximized
 
         ' If any step throws, only a log line is written and the remaining menu updates are
@@ -191,7 +191,7 @@ Public Class frmMain
         ' Maintenance_log runs before the first log line of the session.
         Maintenance_log()
         log("")
-        log("======= Nouvelle session VelriNix [Version " & Version & "] =======")
+        log("======= Nouvelle session VelriNix [ClassVelriNix.Version " & ClassVelriNix.Version & "] =======")
 
         'sauvegarde
         Backup_label.Text = "Connexion au serveur veuillez patienter......"
@@ -245,7 +245,7 @@ Public Class frmMain
                     My.Settings.MakeManualBackup = True
                 End If
                 If My.Settings.MakeManualBackup = False Then
-                    message("107", MsgBoxStyle.Critical)
+                    langue.message("107", MsgBoxStyle.Critical)
                 End If
             End If
         End If
@@ -333,7 +333,7 @@ Public Class frmMain
             Return True
 
         Catch ex As Exception
-            message(ex.Message, MsgBoxStyle.Critical)
+            langue.message(ex.Message, MsgBoxStyle.Critical)
             Return False
         End Try
 
@@ -377,7 +377,7 @@ Public Class frmMain
                 ' records that it will be overwritten.
                 If My.Computer.FileSystem.FileExists(ExtractFilename & "mdb") Then
                     log("[OPENDIALOG] Le fichier existe déjà en MDB.")
-                    If message("67", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
+                    If langue.message("67", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
                         Return False
                     Else
                         log("[OPENDIALOG] Le fichier Access sera écrasé suite à l'accord donné par le client.")
@@ -397,7 +397,7 @@ Public Class frmMain
             Return False
 
         Catch ex As Exception
-            message(ex.ToString, MsgBoxStyle.Critical)
+            langue.message(ex.ToString, MsgBoxStyle.Critical)
             Return False
         End Try
 
@@ -428,7 +428,7 @@ Public Class frmMain
         ' Si Fichier Vcb = Crypté vers fichier mdb
         ' Si fichier mdb alors Ne fais rien
         If ClassVelriNix.IsCheminAcces_isVCB_Format Then
-            Call DecryptFile()
+            Call fichier.DecryptFile()
         End If
 
         ' Maj Log
@@ -510,7 +510,7 @@ Public Class frmMain
                 Case 1
 
                     Cursor = Cursors.Default
-                    If message("116", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                    If langue.message("116", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         Cursor = Cursors.WaitCursor
                         ' CheckBDD(True) runs the repair. A 0 result then follows the same steps
                         ' as the success path above.
@@ -523,7 +523,7 @@ Public Class frmMain
                             Return True
                         Else
                             log("WARNING CHECKBBD : Le client a demandé une réparation de la structure mais elle a échoué.")
-                            message("94", MsgBoxStyle.Critical)
+                            langue.message("94", MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
 
                             Call ClassVelriNix.ConvertCheminAcces_en_vcb()
@@ -533,7 +533,7 @@ Public Class frmMain
                     Else
                         log("WARNING CHECKBBD : #1 La structure de la base est incorrecte mais le client n'a pas lancé la réparation.")
                         Call Supprime_("mdb")
-                        message("94", MsgBoxStyle.Critical)
+                        langue.message("94", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
 
                         Call ClassVelriNix.ConvertCheminAcces_en_vcb()
@@ -648,7 +648,7 @@ Public Class frmMain
 
     Private Sub frmMain_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing banner matching the one written in Load.
-        log("======= Fin de la session VelriNix [Version " & Version & "] =======")
+        log("======= Fin de la session VelriNix [ClassVelriNix.Version " & ClassVelriNix.Version & "] =======")
     End Sub
 
 
@@ -678,7 +678,7 @@ Public Class frmMain
     End Sub
 
     Private Sub TestFormCountToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        message("Count Form : " & My.Application.OpenForms.Count, MsgBoxStyle.Information)
+        langue.message("Count Form : " & My.Application.OpenForms.Count, MsgBoxStyle.Information)
     End Sub
 
     ''' <summary>
@@ -717,7 +717,7 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-            message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+            langue.message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -744,7 +744,7 @@ Public Class frmMain
 
         Catch ex As Exception
 
-            message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+            langue.message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
     End Sub
@@ -758,7 +758,7 @@ Public Class frmMain
         Try
             Process.Start(chaineYouTube)
         Catch ex As Exception
-            message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+            langue.message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '############# 0.44 ##########################
@@ -785,7 +785,7 @@ Public Class frmMain
                     Process.Start(urlFAQ)
                 End If
             Catch ex As Exception
-                message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+                langue.message("Impossible d'ouvrir le navigateur" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
             End Try
         Else
             ClassVelriNix.informationServeurOffline()

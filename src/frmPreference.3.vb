@@ -302,7 +302,7 @@ Partial Public Class frmPreference
         ' equal, length. Only the IsCryptageOK failure also empties the current-password box.
         If Not IsCryptageOK(txtBoxNewMdP.Text) Then
             txtBoxNewMdP.BackColor = Color.Red
-            message("61", MsgBoxStyle.Critical)
+            langue.message("61", MsgBoxStyle.Critical)
             txtBoxActualPass.Text = ""
             Return False
         End If
@@ -362,7 +362,7 @@ Partial Public Class frmPreference
 
             ' Close does not end this handler, so the connection string is rebuilt and the message
             ' shown after the form is closed.
-            STRING_CONNEXION = ClassVelriNix.GetStringConnexion()
+            SQL.STRING_CONNEXION = ClassVelriNix.GetStringConnexion()
             MsgBox("Le mot de passe de votre fichier a bien été modifié.", MsgBoxStyle.Information, "Changement du mot de passe")
         Else
             'ne rien faire

@@ -41,19 +41,19 @@ Partial Public Class frmPreference
 
             For Each item In list_mots_cles
                 ProgressBar_keywords.Value += 1
-                log("Mot clé dont l'occurence est de " & occurence.ToString & " == > " & item.ToString)
+                ClassVelriNix.log("Mot clé dont l'occurence est de " & occurence.ToString & " == > " & item.ToString)
                 V3Note_replaceInAllpatient(item.ToString, "")
             Next
 
         Catch ex As Exception
-            log("[ListOfKeyWord] Erreur lors de la constitution de la liste des mots clés à occurence de " & occurence.ToString & " Erreur :" & ex.Message)
+            ClassVelriNix.log("[ListOfKeyWord] Erreur lors de la constitution de la liste des mots clés à occurence de " & occurence.ToString & " Erreur :" & ex.Message)
             Erreur_GestionMotCles = True
         End Try
 
     End Sub
 
     Private Sub V3Note_replaceInAllpatient(ByVal expression As String, ByVal replace As String)
-        log("[REPLACE KEYWORD] Remplacer : " & expression & " par " & replace)
+        ClassVelriNix.log("[REPLACE KEYWORD] Remplacer : " & expression & " par " & replace)
         Dim patientID As Integer
         ' Single quotes are doubled so the keyword can sit inside the SQL string literal below.
         Dim txt As String = expression.Replace("'", "''")
@@ -69,7 +69,7 @@ Partial Public Class frmPreference
             ' Erreur_GestionMotCles.
             If nb_patient <= 0 Then
                 MsgBox("Le mots clés " & expression & " n'existe pas dans la base.")
-                log("[REPLACE KEYWORD] Le mot clé n'existe, la fonctio SQL a renvoyé NULL")
+                ClassVelriNix.log("[REPLACE KEYWORD] Le mot clé n'existe, la fonctio SQL a renvoyé NULL")
                 Display_Erreur_GestionMotCles = False
 
                 Exit Sub
@@ -83,16 +83,16 @@ Partial Public Class frmPreference
                 ProgressBar_keywords.Value = t
                 patientID = dts.Tables(0).Rows(t).Item(0)
                 If Not V3notes_replace(expression, replace, patientID) Then
-                    log("[REPLACE KEYWORD] Une erreur est survenue pour le patientID" & patientID.ToString & " " & read("select nom+' '+prenom, V3_notes from patientnew where patientid=" & patientID.ToString))
+                    ClassVelriNix.log("[REPLACE KEYWORD] Une erreur est survenue pour le patientID" & patientID.ToString & " " & read("select nom+' '+prenom, V3_notes from patientnew where patientid=" & patientID.ToString))
 
                     Erreur_GestionMotCles = True
                 End If
 
             Next
-            log("REPLACE KEYWORD] Fin de l'opération")
+            ClassVelriNix.log("REPLACE KEYWORD] Fin de l'opération")
 
         Catch ex As Exception
-            log("[REPLACE KEYWORD] Erreur : " & ex.Message.ToString)
+            ClassVelriNix.log("[REPLACE KEYWORD] Erreur : " & ex.Message.ToString)
             Erreur_GestionMotCles = True
         End Try
     End Sub
@@ -120,7 +120,7 @@ Partial Public Class frmPreference
 
             Return UpdateV3Notes(list_kwds, patientID)
         Catch ex As Exception
-            log("[V3notes_replace] Oups... l'erreur suivant est survenue : " + ex.Message.ToString)
+            ClassVelriNix.log("[V3notes_replace] Oups... l'erreur suivant est survenue : " + ex.Message.ToString)
             Erreur_GestionMotCles = True
             Return False
         End Try
@@ -144,13 +144,13 @@ Partial Public Class frmPreference
             Else
                 mykwds = ""
             End If
-            log("[UPDATEV3NOTES] Nouvelle chaine de mots clés : " & mykwds)
+            ClassVelriNix.log("[UPDATEV3NOTES] Nouvelle chaine de mots clés : " & mykwds)
             ' Quotes are doubled for the same reason as in V3Note_replaceInAllpatient.
             mykwds = mykwds.Replace("'", "''")
             Return connex_Action("update patientnew set V3_notes='" & mykwds & "' where patientid=" & patientid)
 
         Catch ex As Exception
-            log("[UPDATEV3NOTES] Erreur : " & ex.Message)
+            ClassVelriNix.log("[UPDATEV3NOTES] Erreur : " & ex.Message)
             Erreur_GestionMotCles = True
             Return False
         End Try

@@ -2250,7 +2250,7 @@ Public Class langue
             _message(79) = "La procédure de sauvegarde et de sécurisation de vos données a été annulée"
             Return MsgBox(texte, MsgBoxStyle, "Information")
         Catch ex As Exception
-            texte = noMessage
+            Return MsgBox(noMessage, MsgBoxStyle, "Information")
         End Try
     End Function
 

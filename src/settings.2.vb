@@ -41,11 +41,10 @@ Public Class openWithMe
         Try
 
             ' A missing argument throws on tab(1) and returns False. The match is case-sensitive
-            ' and can be anywhere in the path, and the last three characters are replaced by "mdb"
-            ' whatever they are: "C:\cab\x.vcb" becomes "C:\cab\x.mdb".
+            ' and can be anywhere in the path. The .vcb path is kept: opening decrypts it.
             If tab(1).Contains(".vcb") Then
 
-                My.Settings.CheminAcces = tab(1).Substring(0, tab(1).Length - 3) + "mdb"
+                My.Settings.CheminAcces = tab(1)
                 My.Settings.CheminAcces = enigma.Encoding(My.Settings.CheminAcces)
                 My.Settings.Acces = ""
                 Return True

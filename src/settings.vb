@@ -41,7 +41,7 @@ Public Class settings
             ' that error ends up only in the log below.
             Dim urlModele As String = Environment.GetCommandLineArgs()(0)
 
-            Dim pathFolder As String = urlModele.Substring(0, urlModele.LastIndexOf("\"c))
+            Dim pathFolder As String = IO.Path.GetDirectoryName(urlModele)
 
             'Fichiers Modeles
 
@@ -351,7 +351,7 @@ Public Class settings
 
     End Function
 
-    Public Shared Function SetValue_settings(ByVal variable As String, ByVal valeur As String, ByVal commentaire As String) As Boolean
+    Public Shared Function SetValue_settings(ByVal variable As String, ByVal valeur As String, Optional ByVal commentaire As String = "") As Boolean
 
         ' Rejects Nothing, an empty value, a value over 200 characters, a name that is empty or
         ' over 30 characters, and a comment over 536870910 characters. commentaire and variable

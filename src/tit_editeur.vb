@@ -192,7 +192,7 @@ Public Class tit_editeur
             ' Implicit conversion of the label text. A non-numeric text throws and lands in the
             ' Catch.
             Dim id As Integer = Consultations.LblSaveID.Text
-            Dim data As Data.DataSet = connex("select therapie.label_therapie from patientnew inner join therapie on patientnew.therapie=therapie.idx where patientnew.patientid=" & id)
+            Dim data As Data.DataSet = SQL.connex("select therapie.label_therapie from patientnew inner join therapie on patientnew.therapie=therapie.idx where patientnew.patientid=" & id)
             Console.WriteLine("ID = " & id & " résultat SQL = " & data.Tables(0).Rows(0)(0).ToString.ToUpper())
             ' Rows(0) throws when the patient has no matching therapy. That case also gives False.
             If data.Tables(0).Rows(0)(0).ToString.ToUpper = "TCC" Then
@@ -335,7 +335,7 @@ Public Class tit_editeur
         ' does not ask again.
         If document_modifie And Me.Visible Then
 
-            If message("42", vbYesNo) = vbYes Then
+            If langue.message("42", vbYesNo) = vbYes Then
                 SaveModif()
             End If
 
@@ -821,7 +821,7 @@ Public Class tit_editeur
                                 statusDocument.Text = "document enregistré"
 
                             Catch ex As Exception
-                                message(ex.Message & Text, MsgBoxStyle.Exclamation)
+                                langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
                             End Try
 
 
@@ -835,7 +835,7 @@ Public Class tit_editeur
                                 statusDocument.Text = "document enregistré"
 
                             Catch ex As Exception
-                                message(ex.Message & Text, MsgBoxStyle.Exclamation)
+                                langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
                             End Try
 
 
@@ -904,7 +904,7 @@ Public Class tit_editeur
                                     statusDocument.Text = "document enregistré"
 
                                 Catch ex As Exception
-                                    message(ex.Message & Text, MsgBoxStyle.Exclamation)
+                                    langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
                                 End Try
 
 
@@ -918,7 +918,7 @@ Public Class tit_editeur
                                     statusDocument.Text = "document enregistré"
 
                                 Catch ex As Exception
-                                    message(ex.Message & Text, MsgBoxStyle.Exclamation)
+                                    langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
                                 End Try
 
 
@@ -939,7 +939,7 @@ Public Class tit_editeur
 
         Catch ex As Exception
 
-            message(ex.Message & Text, MsgBoxStyle.Exclamation)
+            langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
 
         End Try
 
@@ -959,10 +959,10 @@ Public Class tit_editeur
                 ' Raised so other forms can cancel shutdown
                 RaiseEvent ExitApplication(Me, Nothing)
                 ' Check if any form demands shutdown
-                If m_CancelExit Then
+                If Forms.m_CancelExit Then
                     ' This global flag is used by the forms to signal a requested
                     ' cancel of the shutdown
-                    m_CancelExit = False ' reset the cancel flag
+                    Forms.m_CancelExit = False ' reset the cancel flag
                     Return
                 Else ' Close MainForm and then quit the app
                     ' Close the main application form and exit the application
@@ -970,7 +970,7 @@ Public Class tit_editeur
                     My.Application.OpenForms(0).Close()
                     ' Closing the main form can itself set m_CancelExit from a Closing handler. In
                     ' that case the application is not exited.
-                    If m_CancelExit Then Return
+                    If Forms.m_CancelExit Then Return
                     Application.Exit()
                 End If
             Else ' If only one form is open then close it (not exit)
@@ -1360,7 +1360,7 @@ Public Class tit_editeur
 
         Catch ex As Exception
 
-            message(ex.Message & Text, MsgBoxStyle.Exclamation)
+            langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
 
         End Try
     End Sub
@@ -1415,7 +1415,7 @@ Public Class tit_editeur
 
         Catch ex As Exception
 
-            message(ex.Message & Text, MsgBoxStyle.Exclamation)
+            langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
 
         End Try
     End Sub
@@ -1465,7 +1465,7 @@ Public Class tit_editeur
 
         Catch ex As Exception
 
-            message(ex.Message & Text, MsgBoxStyle.Exclamation)
+            langue.message(ex.Message & Text, MsgBoxStyle.Exclamation)
 
         End Try
 

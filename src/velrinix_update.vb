@@ -27,7 +27,7 @@ Public Class velrinix_update
         Try
             WebBrowser1.Navigate(New Uri(adresse))
         Catch ex As UriFormatException
-            WebBrowser1.Enabled = False
+            WebBrowser1.Visible = False
         End Try
     End Sub
 
@@ -63,7 +63,7 @@ Public Class velrinix_update
             Return True
         Catch ex As Exception
             ClassVelriNix.ServeurOnLine = False
-            WebBrowser1.Enabled = False
+            WebBrowser1.Visible = False
             Label1.Text = "Le serveur est momentanément indisponible."
             Label2.Text = "Veuillez réessayer plus tard ou vous connecter à la page Google+"
             btnNext.Enabled = False

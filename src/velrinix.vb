@@ -277,6 +277,7 @@ Public Class velrinix
             ' Lecture de la réponse
             Dim resp1 As Net.HttpWebResponse
             resp1 = req1.GetResponse
+            resp1.Close()
 
         Catch ex As Exception
 

@@ -15,6 +15,7 @@ Public Module Runner
         Console.SetOut(New StreamWriter(Console.OpenStandardOutput()) With {.AutoFlush = True})
         Work = Path.Combine(Path.GetTempPath(), "velrinix-tests-" & Process.GetCurrentProcess().Id)
         Directory.CreateDirectory(Work)
+        StartServer()
         AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception.ToString())
         Dim answering As New Timer With {.Interval = 50}
         AddHandler answering.Tick, AddressOf AnswerDialogs
@@ -35,6 +36,7 @@ Public Module Runner
                 End Try
             Next
         Next
+        StopServer()
         Console.WriteLine($"{passed} passed, {failed} failed")
         ' Ends at once: Mono's WinForms finalizers can throw while the process shuts down.
         _exit(If(failed > 0 OrElse passed = 0, 1, 0))

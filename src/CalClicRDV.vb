@@ -73,7 +73,7 @@ Public Class CalClicRDV
 
             url = url & "&deleted=false"
 
-            url.Replace(" ", "%")
+            url = url.Replace(" ", "%20")
 
             ' The key must stay last so the console line below can cut the URL at "&apikey=" and
             ' hide it.

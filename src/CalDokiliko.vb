@@ -7,13 +7,13 @@ Public Class CalDokiliko
     ''' <summary>
     ''' Acquisition des rendez-vous Dokiliko
     ''' </summary>
-    ''' <param name="day">Si day = 1 pour aujourd'hui sinon 1 mois</param>
+    ''' <param name="day">Si day = 1 pour aujourd'hui sinon day jours</param>
     Public Shared Function geteventClicRDV(day As Integer) As Boolean
         Dim data As String = ""
         If day = 1 Then
             data = request(True)
         Else
-            data = request(False)
+            data = request(False, day)
         End If
 
         ' request returns "" on any failure, so the list is left untouched and False is returned.
@@ -58,7 +58,7 @@ Public Class CalDokiliko
     ''' <summary>
     ''' Acquisition à J-1 du mois en cours
     ''' </summary>
-    Public Shared Function request(daynow As Boolean) As String
+    Public Shared Function request(daynow As Boolean, Optional day As Integer = 1) As String
         Dim doctor_ID As String = settings.GetValue_settings("dokiliko_doctorID")
         Dim practice_ID As String = settings.GetValue_settings("dokiliko_PracticeID")
         Dim login As String = settings.GetValue_settings("dokiliko_login")
@@ -66,7 +66,7 @@ Public Class CalDokiliko
 
         ' The date is taken one hour back, so at 00:30 the range begins on the previous day.
         Dim date1 As String = Format(Now.AddHours(-1), "yyyy-MM-dd")
-        Dim date2 As String = Format(Now.AddMonths(1), "yyyy-MM-dd")
+        Dim date2 As String = Format(Now.AddDays(day), "yyyy-MM-dd")
 
         Dim duree As String = ""
 

@@ -43,7 +43,7 @@ Public Class CalGoogle
                 Return False
             End If
 
-            scopes.Add(CalendarService.Scope.Calendar)
+            If Not scopes.Contains(CalendarService.Scope.Calendar) Then scopes.Add(CalendarService.Scope.Calendar)
 
             Dim credential As UserCredential
 
@@ -131,6 +131,7 @@ Public Class CalGoogle
         ' NOW invoke the list method to fetch the events.
 
         calevents.Clear()
+        caleventsDistant.Clear()
 
         For Each event_ As [Event] In request.Execute().Items
 
@@ -141,7 +142,6 @@ Public Class CalGoogle
 
                 End If
             End If
-            ' Summaries are appended to caleventsDistant, which this method does not clear.
             caleventsDistant.Add(event_.Summary)
 
         Next

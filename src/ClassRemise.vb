@@ -23,7 +23,7 @@ Public Class ClassRemise
 
             ' The reference becomes the file name, and the folder is opened after saving.
             clw.Sauver(ClassVelriNix.GetPathRemise() + ClassVelriNix.GetReference)
-            Process.Start(ClassVelriNix.GetPathRemise())
+            Try : Process.Start(ClassVelriNix.GetPathRemise()) : Catch : End Try
 
             Return True
         Catch ex As Exception

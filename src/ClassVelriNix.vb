@@ -574,7 +574,7 @@ Public Class ClassVelriNix
     Public Shared Function GetPathRemise() As String
         Dim path As String = enigma.Decoding(My.Settings.CheminAcces)
         path = path.Substring(0, path.Length - 4)
-        Dim pathremise As String = path & "_dossiers\@Remises\"
+        Dim pathremise As String = IO.Path.Combine(path & "_dossiers", "@Remises") & IO.Path.DirectorySeparatorChar
 
         ' On verifie que le dossier de remise existe sinon on le cree
         If System.IO.Directory.Exists(pathremise) = False Then System.IO.Directory.CreateDirectory(pathremise)

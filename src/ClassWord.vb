@@ -166,6 +166,7 @@ Partial Class ClassWord
                 _MonTableau = Nothing
                 AtteindreSignet("montant_total", Somme & " " & ClassVelriNix.devise)
             End If
+            Return True
         Catch ex As Exception
         End Try
     End Function
@@ -289,7 +290,7 @@ Partial Class ClassWord
         Dim oLinkToFile As Object = True
         ' The picture is linked and not saved with the document, so the image file must stay at
         ' its path for it to show.
-        Me._MonImage = Me._MonRange.InlineShapes.AddPicture(FichierImage, oSaveWithDocument, oLinkToFile, M)
+        Me._MonImage = Me._MonRange.InlineShapes.AddPicture(FichierImage, oLinkToFile, oSaveWithDocument, M)
     End Sub
 
     Public Sub TailleImage(ByVal Pourcent As Integer)

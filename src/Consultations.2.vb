@@ -45,17 +45,17 @@ Partial Public Class Consultations
         Private insertion As Boolean = False
         Private modifie As Boolean = False
         Private bNav As Boolean = False
-        Private WithEvents btnPrem, btnAvant, btnApres, btnDern, btnNouv, btnSave, btnPrint, btnHono, btnAbs, btnFact, btnFiche, btnFermer As ToolStripButton
-        Private lblPos As New ToolStripLabel("0/0")
-        Private WithEvents dtpDate As DateTimePicker
-        Private WithEvents rtbNotes As New RichTextBox With {.Dock = DockStyle.Fill}
-        Private WithEvents txtTarif, txtCheque, txtRem, txtInfoPaie, txtHono As TextBox
-        Private WithEvents cboPaie, cboType As ComboBox
-        Private WithEvents chkAbsent As CheckBox
+        Friend WithEvents btnPrem, btnAvant, btnApres, btnDern, btnNouv, btnSave, btnPrint, btnHono, btnAbs, btnFact, btnFiche, btnFermer As ToolStripButton
+        Friend lblPos As New ToolStripLabel("0/0")
+        Friend WithEvents dtpDate As DateTimePicker
+        Friend WithEvents rtbNotes As New RichTextBox With {.Dock = DockStyle.Fill}
+        Friend WithEvents txtTarif, txtCheque, txtRem, txtInfoPaie, txtHono As TextBox
+        Friend WithEvents cboPaie, cboType As ComboBox
+        Friend WithEvents chkAbsent As CheckBox
         Private lblAbsent As New Label                     ' hidden, bound to CodeBanque
         Private lblDate As New Label                       ' hidden, bound to DateConsult (the row to update)
         Private lblResume As New Label With {.Dock = DockStyle.Fill}
-        Private lblSolde As New Label With {.Dock = DockStyle.Bottom, .Height = 36}
+        Friend lblSolde As New Label With {.Dock = DockStyle.Bottom, .Height = 36}
 
         Friend Sub New(f As Consultations, id As Integer, titre As String)
             frm = f

@@ -537,13 +537,14 @@ Public Class DSM5_dev
     End Sub
 
     ''' <summary>
-    ''' Writes the keys back but leaves modified set, so closing still asks.
+    ''' Writes the keys back and clears modified, so closing does not ask again.
     ''' </summary>
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Consultations.lblMainDiag.Text = lblCle1.Text
         Consultations.lblSubDiag.Text = lblCle2.Text
         Consultations.lblPersonnalite.Text = lblCle3.Text
         Consultations.Affichediag(True)
+        modified = False
 
     End Sub
 

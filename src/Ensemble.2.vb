@@ -172,7 +172,7 @@ Partial Public Class ensemble
             TSC_annee.Items.Add(Year(Now))
         End If
 
-        TSC_annee.SelectedItem = Now.Year
+        TSC_annee.SelectedIndex = TSC_annee.FindStringExact(Now.Year.ToString)
 
         '**************GESTION DU COMBOX DES TYPES DE PAIEMENT
 

@@ -347,26 +347,26 @@ Partial Public Class ensemble
             .Columns(1).SortMode = DataGridViewColumnSortMode.NotSortable
             ' Row indexes follow the labels added earlier: 0 single visit, 1 from 2 to 5, 2 from 6
             ' to 15, 3 sixteen or more, 4 total consultations, 5 total patients.
-            .Rows(0).Cells(1).Value = pourcentage(j1, al_nb_consults.Count - 1) 'Une seule fois
-            .Rows(1).Cells(1).Value = pourcentage(j2, al_nb_consults.Count - 1) 'Entre 2 et 5 inclu
-            .Rows(2).Cells(1).Value = pourcentage(j3, al_nb_consults.Count - 1) 'Entre 6 et 15 inclu
-            .Rows(3).Cells(1).Value = pourcentage(j4, al_nb_consults.Count - 1) 'Plus de 16
+            .Rows(0).Cells(1).Value = pourcentage(j1, al_nb_consults.Count) 'Une seule fois
+            .Rows(1).Cells(1).Value = pourcentage(j2, al_nb_consults.Count) 'Entre 2 et 5 inclu
+            .Rows(2).Cells(1).Value = pourcentage(j3, al_nb_consults.Count) 'Entre 6 et 15 inclu
+            .Rows(3).Cells(1).Value = pourcentage(j4, al_nb_consults.Count) 'Plus de 16
             .Rows(4).Cells(1).Value = total.ToString 'Total consultations
-            .Rows(5).Cells(1).Value = (al_nb_consults.Count - 1) 'Total patients
+            .Rows(5).Cells(1).Value = (al_nb_consults.Count) 'Total patients
             .AutoResizeColumns()
             .Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         End With
 
 
-        j5 += al_nb_consults.Count - 1
+        j5 += al_nb_consults.Count
 
 
         ' Remplissage du textbox 3
         ensemble.BtnAbsent.Text &= " >Résumé : " & vbCrLf
-        ensemble.BtnAbsent.Text &= "    - 1 Séance (" & pourcentage(j1, al_nb_consults.Count - 1) & ")" & vbCrLf
-        ensemble.BtnAbsent.Text &= "    - Entre 2 et 5 Séances (" & pourcentage(j2, al_nb_consults.Count - 1) & ")" & vbCrLf
-        ensemble.BtnAbsent.Text &= "    - Entre 5 et 15 Séances (" & pourcentage(j3, al_nb_consults.Count - 1) & ")" & vbCrLf
-        ensemble.BtnAbsent.Text &= "    - Plus de 16 Séances (" & pourcentage(j4, al_nb_consults.Count - 1) & ")" & vbCrLf
+        ensemble.BtnAbsent.Text &= "    - 1 Séance (" & pourcentage(j1, al_nb_consults.Count) & ")" & vbCrLf
+        ensemble.BtnAbsent.Text &= "    - Entre 2 et 5 Séances (" & pourcentage(j2, al_nb_consults.Count) & ")" & vbCrLf
+        ensemble.BtnAbsent.Text &= "    - Entre 5 et 15 Séances (" & pourcentage(j3, al_nb_consults.Count) & ")" & vbCrLf
+        ensemble.BtnAbsent.Text &= "    - Plus de 16 Séances (" & pourcentage(j4, al_nb_consults.Count) & ")" & vbCrLf
 
 
         ' sort index 
@@ -459,7 +459,7 @@ Partial Public Class ensemble
         Try
             ' Returns True only when the query succeeds and returns a nonzero count. Any exception
             ' gives False.
-            Dim i As Integer = SQL.read("select count(*) from PatientNew where year(DateConsult) = " & year)
+            Dim i As Integer = SQL.read("select count(*) from ConsultationNew where year(DateConsult) = " & year)
             If i = 0 Then
                 Return False
             End If

@@ -38,14 +38,14 @@ Public Class Facturation
 
             Dim cheminDocument = enigma.Decoding(My.Settings.CheminAcces)
             cheminDocument = cheminDocument.Substring(0, cheminDocument.Length - 4)
-            Dim dossierdestination = cheminDocument + "_dossiers\@Facturation\"
+            Dim dossierdestination = IO.Path.Combine(cheminDocument + "_dossiers", "@Facturation") + IO.Path.DirectorySeparatorChar
 
             If Not IO.Directory.Exists(dossierdestination) Then
                 IO.Directory.CreateDirectory(dossierdestination)
             End If
 
             wrd.Sauver(dossierdestination + "Facture#" + noFacture + "_" + nom_prenom)
-            Process.Start(dossierdestination)
+            Try : Process.Start(dossierdestination) : Catch : End Try
 
             Return True
         Catch ex As Exception
@@ -81,7 +81,7 @@ Public Class Facturation
             Try
                 Dim value = Dialog1.LastSeance.Text
                 value = CInt(value).ToString()
-                condition_x_last_facture = " TOP " + value + ", "
+                condition_x_last_facture = " TOP " + value + " "
             Catch ex As Exception
                 condition_x_last_facture = " "
             End Try

@@ -74,9 +74,9 @@ Public Class LoadDataSetXMLDataSample
     ''' carry over.
     ''' </summary>
     Public Shared Sub Main()
-        ' Run expects the XML path at index 0 and the schema path at index 1. The schema name has
-        ' no folder, so it resolves against the current working directory.
-        Dim targs As String() = {ClassVelriNix.MyDocumentFolderResultXML, myLoadSchema}
+        ' Run expects the XML path at index 0 and the schema path at index 1. The schema ships
+        ' beside the program.
+        Dim targs As String() = {ClassVelriNix.MyDocumentFolderResultXML, IO.Path.Combine(Application.StartupPath, myLoadSchema)}
         Dim mysample As New LoadDataSetXMLDataSample
         mysample.Run(targs)
     End Sub 'Main
@@ -90,7 +90,8 @@ Public Class LoadDataSetXMLDataSample
     ''' </summary>
     Public Sub Run(args As String())
         ' The shared document is replaced on every call, so all instances see the most recent
-        ' load.
+        ' load. The report is cleared first, so a failed load leaves no earlier login's blocks.
+        cotations.cotation = ""
         Try
             ' Create a new XmlDataDocument.
             myXmlDataDocument = New XmlDataDocument()

@@ -25,6 +25,8 @@ Public Class Manage_table_therapie
         Load_Table()
         Initialise_DataGridView()
         Load_Combo()
+        ' Mono's DataGridView never raises RowValidated; it raises RowLeave once the edit is ended.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler DGV_therapie.RowLeave, AddressOf DGV_therapie_RowValidated1
     End Sub
 
     Private Sub Load_Combo()
@@ -389,13 +391,13 @@ Public Class Manage_table_therapie
                     If Not DGV_therapie.Rows(e.RowIndex).Cells(1).Value Is DBNull.Value And Not DGV_therapie.Rows(e.RowIndex).Cells(2).Value Is DBNull.Value Then ' si un Insert possible (colonnes remplies)
                         ' CInt throws on non-numeric fee text. The exception is caught below and
                         ' only logged, so nothing is inserted.
-                        Insert_(DGV_therapie.Rows(e.RowIndex).Cells(1).Value.ToString, CInt(DGV_therapie.Rows(e.RowIndex).Cells(2).Value.ToString))
+                        If Insert_(DGV_therapie.Rows(e.RowIndex).Cells(1).Value.ToString, CInt(DGV_therapie.Rows(e.RowIndex).Cells(2).Value.ToString)) Then DGV_therapie.Rows(e.RowIndex).Cells(0).Value = CInt(SQL.read("select max(idx) from " & TABLENAME))
                     Else
                         MsgBox("Vous devez remplir tous les champs", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Echec de la création d'un nouvel item")
                     End If
                 Else
                     If Not DGV_therapie.Rows(e.RowIndex).Cells(1).Value Is DBNull.Value Then ' si un Insert possible (colonne remplie >1 )
-                        Insert_(DGV_therapie.Rows(e.RowIndex).Cells(1).Value.ToString)
+                        If Insert_(DGV_therapie.Rows(e.RowIndex).Cells(1).Value.ToString) Then DGV_therapie.Rows(e.RowIndex).Cells(0).Value = CInt(SQL.read("select max(idx) from " & TABLENAME))
                     Else
                         MsgBox("Vous devez remplir tous les champs", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Echec de la création d'un nouvel item")
                     End If

@@ -20,7 +20,7 @@ Public Class caisse
         If tmp Then
             ToolStripComboBox_year.Items.Add(Year(Now))
         End If
-        ToolStripComboBox_year.SelectedItem = Now.Year
+        ToolStripComboBox_year.SelectedIndex = ToolStripComboBox_year.FindStringExact(Now.Year.ToString)
     End Sub
 
     Private Sub Initialise_DGV()

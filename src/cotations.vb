@@ -111,7 +111,8 @@ Public Class cotations
             Dim domaine As String = ""
 
             ' Select Case takes the first matching branch, so "< 44" only sees scores from 21 up.
-            ' A score of 30 gives the mild-anxiety text and 50 the other-anxiety-disorder text.
+            ' A score of 30 gives the mild-anxiety text, 50 the other-anxiety-disorder text and 56
+            ' or more the generalised-anxiety text.
             Select Case scoreGlobal
                 Case < 21
                     inquietude = "Sujet normal"
@@ -119,7 +120,7 @@ Public Class cotations
                     inquietude = "Sujet légèrement anxieux, non pathologique"
                 Case < 56
                     inquietude = "Sujet ayant un autre trouble anxieux"
-                Case > 56
+                Case >= 56
                     inquietude = "Sujet souffrant d'un trouble d'anxiété généralisé"
             End Select
 
@@ -426,9 +427,10 @@ Public Class cotations
                             If j = 0 Then psychotism += 1
                         Case 1, 6, 11, 16, 20, 28, 36, 40, 45, 51, 55, 58, 61, 63, 67, 69, 72, 78, 90, 94
                             extraversion += j
-                        ' The same reversed rule applies to three more psychotism items.
+                        ' Reversed extraversion items (23 E items and 32 P items, as the report
+                        ' prints): one point for an answer of 0.
                         Case 24, 33, 47
-                            If j = 0 Then psychotism += 1
+                            If j = 0 Then extraversion += 1
                         Case 3, 8, 13, 17, 22, 26, 31, 35, 38, 43, 46, 52, 60, 65, 70, 74, 76, 80, 83, 84, 87, 92, 97, 100
                             neuroticism += j
                         Case 15, 23, 39, 62, 86, 98
@@ -1139,31 +1141,31 @@ Public Class cotations
                     Console.WriteLine("Score à la question " + no.ToString() + " = " + dts.Tables(1).Rows(i).Item(2).ToString())
 
                     ' Eleven subscales: items 1 to 64 feed the first eight and items 65 to 91 the
-                    ' last three. Every answer passes through coteanorexie, which always returns 0
-                    ' to 3.
+                    ' last three. Every answer passes through coteanorexie with its item number,
+                    ' which always returns 0 to 3.
                     Select Case no
                         Case 1, 7, 11, 16, 25, 32, 49
-                            MinceurN += coteanorexie(j)
+                            MinceurN += coteanorexie(j, no)
                         Case 4, 5, 28, 38, 46, 53, 61
-                            BoulimieN += coteanorexie(j)
+                            BoulimieN += coteanorexie(j, no)
                         Case 2, 9, 12, 19, 31, 45, 55, 59, 62
-                            m_corpsN += coteanorexie(j)
+                            m_corpsN += coteanorexie(j, no)
                         Case 10, 18, 20, 24, 27, 37, 41, 42, 50, 56
-                            InefficaciteN += coteanorexie(j)
+                            InefficaciteN += coteanorexie(j, no)
                         Case 13, 29, 36, 43, 52, 63
-                            PerfectionN += coteanorexie(j)
+                            PerfectionN += coteanorexie(j, no)
                         Case 15, 17, 23, 30, 34, 54, 57
-                            MefianceN += coteanorexie(j)
+                            MefianceN += coteanorexie(j, no)
                         Case 8, 21, 26, 33, 40, 44, 47, 51, 60, 64
-                            ConscienceIntN += coteanorexie(j)
+                            ConscienceIntN += coteanorexie(j, no)
                         Case 3, 6, 14, 22, 35, 39, 48, 58
-                            PeurMatN += coteanorexie(j)
+                            PeurMatN += coteanorexie(j, no)
                         Case 66, 68, 71, 75, 78, 82, 86, 88
-                            AsceseN += coteanorexie(j)
+                            AsceseN += coteanorexie(j, no)
                         Case 65, 67, 70, 72, 74, 77, 79, 81, 83, 89, 90
-                            PulsionN += coteanorexie(j)
+                            PulsionN += coteanorexie(j, no)
                         Case 69, 73, 76, 80, 84, 87, 91
-                            InsecuriteN += coteanorexie(j)
+                            InsecuriteN += coteanorexie(j, no)
                     End Select
                 End If
             Next
@@ -1614,7 +1616,7 @@ Public Class cotations
             texteRetour += "\b Résultat : \b0 " + Rathus.ToString() + " (le score va de -90 à +90) "
 
             ' The first matching branch wins: -30 reads as phobic, -10 as anxious, 0 as normally
-            ' assertive.
+            ' assertive, 10 or more as well asserted.
             Select Case Rathus
                 Case < -25
                     rep_y_n = " Sujet probablement phobique social"
@@ -1622,7 +1624,7 @@ Public Class cotations
                     rep_y_n = " Sujet probablement anxieux social"
                 Case < 10
                     rep_y_n = " comportement normalement affirmé"
-                Case > 10
+                Case >= 10
                     rep_y_n = " comportement bien affirmé mais aussi agressif"
 
             End Select
@@ -1725,7 +1727,7 @@ Public Class cotations
 
             ' mise en forme de la cotation
             texteRetour = "\b Echelle de Stress Perçu (PSS) : \b0\par\par  "
-            texteRetour += "Résultat : \bo " + PSS.ToString() + "\par\par "
+            texteRetour += "Résultat : \b0 " + PSS.ToString() + "\par\par "
             texteRetour += "L'intervalle de notes possibles s'étent de 0 à 56. Plus le score est élevé, plus le sujet perçoit les exigences des situations comme débordant ses ressources.\par "
             texteRetour += "Cette échelle est un bon indicateur des difficultés d'ajustement des sujet face aux situations rencontrées. " &
                 "Elle fait référence au modèle transactionnel de Lazarus, l'échelle peut donc être utilisée pour déterminé si le stress évalué est un facteur " &
@@ -1845,7 +1847,7 @@ Public Class cotations
             ' mise en forme de la cotation
             texteRetour += "CLUSTER A \par" + critere_para + " \par " + critere_schizophr + " \par " + critere_schizo + " \par "
             texteRetour += "CLUSTER B \par" + critere_histri + " \par " + critere_narcisi + " \par " + critere_borderline + " \par " +
-                critere_antisocial + "\ par "
+                critere_antisocial + "\par "
             texteRetour += "CLUSTER C \par" + critere_eviLL + " \par " + critere_depend + " \par " + critere_passif + " \par " + critere_obsesso + " \par " +
                 critere_depress + " \par "
             cotation = cotation + texteRetour + "\par\par"
@@ -1872,7 +1874,7 @@ Public Class cotations
                     ' Seven reversed items use EAT_inverse and the rest use EAT_scoring. Both
                     ' return 0 to 3, and an item is quoted whenever it scores at least 1.
                     Select Case no
-                        Case 1, 18, 19, 23, 27, 34, 49
+                        Case 1, 18, 19, 23, 27, 34, 39
                             TEAT += EAT_inverse(j)
                             If EAT_inverse(j) > 0 Then
                                 parag += "- " + EAT_item(no)
@@ -2113,10 +2115,11 @@ Public Class cotations
         Return directscore
     End Function
 
-    Shared Function coteanorexie(score As Integer) As Integer
-        Select Case score
+    Shared Function coteanorexie(score As Integer, no As Integer) As Integer
+        ' Reversed items (by item number): the 0 to 5 answer is turned around, 5 to 0.
+        Select Case no
             Case 1, 12, 15, 17, 19, 20, 22, 23, 26, 30, 31, 37, 39, 42, 50, 55, 57, 58, 62, 69, 71, 73, 76, 80, 89, 91
-                score = inverse(score)
+                score = 5 - score
         End Select
 
         ' Final mapping: 0, 1, 2 become 3, 2, 1, and every other value becomes 0.
@@ -2135,13 +2138,14 @@ Public Class cotations
 
     ''' <summary>
     ''' Returns the RTF prefix placed before one SCL-90-R line. 65 is already bold and 70 already
-    ''' takes the stronger prefix. Anything under 65, NaN included, gets "\b0".
+    ''' takes the stronger prefix (bold, colour 1 = red of the editor's colour table). Anything
+    ''' under 65, NaN included, gets "\b0".
     ''' </summary>
     Shared Function miseEnForme(n As Double) As String
         ' Problème de sources multiples lorsque la fonction est dans une library partagée dans une autre
         Dim msg, b, d, e As String
 
-        msg = "\b\red255 "
+        msg = "\b\cf1 "
         b = "\b "
         d = "\b0  "
         e = "\b0"

@@ -404,7 +404,6 @@ Partial Public Class ensemble
                 Exit Sub
             End If
 
-            TSC_annee.SelectedItem = 1 'WE#15
             MsgBox(langue.label(457) & " (" & Format(Choix_date2.Value, "Short Date") & " - " & Format(Choix_date1.Value, "Short Date") & " )", MsgBoxStyle.Information, langue.label(458))
 
         Else
@@ -415,7 +414,6 @@ Partial Public Class ensemble
                 Choix_date1.Enabled = True
                 Choix_date2.Enabled = True
 
-                TSC_annee.SelectedItem = 1 'WE#15
                 ' The proposed period starts the day after the last recorded end: LastQif
                 ' 07/10/2017 gives 08/10/2017 to today.
                 Choix_date2.Value = My.Settings.LastQif.Date.AddDays(1)
@@ -427,7 +425,6 @@ Partial Public Class ensemble
                 Choix_date1.Enabled = True 'évite les propositions par défaut.
                 Choix_date2.Enabled = True
 
-                TSC_annee.SelectedItem = 1 'WE#15
 
                 If MsgBox("L'exportation se fera sur la période sélectionnée : du " & Format(Choix_date2.Value, "Short Date") & " au " & Format(Choix_date1.Value, "Short Date") & " inclu.", vbOKCancel, "Période d'exportation") = MsgBoxResult.Cancel Then
                     Exit Sub

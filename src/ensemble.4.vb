@@ -219,8 +219,8 @@ Partial Public Class ensemble
             If totalPP = 0 Then Dataensemble.Columns(4).Visible = False
             If totalAU = 0 Then Dataensemble.Columns(5).Visible = False
             If totalES = 0 Then Dataensemble.Columns(6).Visible = False
-            If totalNP = 0 Then Dataensemble.Columns(8).Visible = False
-            If totalCPAM = 0 Then Dataensemble.Columns(9).Visible = False
+            If totalNP = 0 Then Dataensemble.Columns(9).Visible = False
+            If totalCPAM = 0 Then Dataensemble.Columns(7).Visible = False
             Dataensemble.Columns(10).Visible = False
             Dataensemble.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Dataensemble.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
@@ -380,7 +380,7 @@ Partial Public Class ensemble
 
         SplitContainer1.Visible = False
         ' The date order is checked only in period mode, when the first picker is enabled.
-        If Choix_date1.Enabled And Choix_date1.Value.Date > Choix_date2.Value.Date Then
+        If Choix_date1.Enabled And Choix_date1.Value.Date < Choix_date2.Value.Date Then
 
             MsgBox("Veuillez vérifier vos filtres.", MsgBoxStyle.Exclamation, "Exportation annulée")
             Exit Sub

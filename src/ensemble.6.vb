@@ -128,7 +128,6 @@ Partial Public Class ensemble
             .Columns.Clear()
             .ReadOnly = True
 
-            .AutoResizeColumnHeadersHeight()
             .RowHeadersVisible = False
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .RowsDefaultCellStyle.ForeColor = Color.Black
@@ -178,7 +177,6 @@ Partial Public Class ensemble
             .Columns.Clear()
             .ReadOnly = True
 
-            .AutoResizeColumnHeadersHeight()
             .RowHeadersVisible = False
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .RowsDefaultCellStyle.ForeColor = Color.Black
@@ -238,7 +236,6 @@ Partial Public Class ensemble
             .Columns.Clear()
             .ReadOnly = True
 
-            .AutoResizeColumnHeadersHeight()
             .RowHeadersVisible = False
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .RowsDefaultCellStyle.ForeColor = Color.Black
@@ -296,7 +293,6 @@ Partial Public Class ensemble
             .Columns.Clear()
             .ReadOnly = True
 
-            .AutoResizeColumnHeadersHeight()
             .RowHeadersVisible = False
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .RowsDefaultCellStyle.ForeColor = Color.Black
@@ -427,7 +423,7 @@ Partial Public Class ensemble
         If TSB_quibox.Text <> "" Then
             Dim leftstring As String
             leftstring = Replace(TSB_quibox.Text, "'", "''")
-            clauseWhereForBalance &= " and Nom like '%" & leftstring & "%'"
+            clauseWhereForBalance &= " and PatientID in (select PatientID from PatientNew where Nom like '%" & leftstring & "%')"
         End If
 
         If TSC_annee.SelectedItem.ToString <> langue.label(448) And TSC_annee.SelectedItem.ToString <> langue.label(449) Then

@@ -30,6 +30,7 @@ Public Class fichier
                 zip.Password = "ZIP_PASSWORD_PREFIX|" & enigma.Decoding(My.Settings.Acces)
                 zip.AddFile(source, "\")
                 zip.Encryption = EncryptionAlgorithm.WinZipAes256
+                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(target))
                 zip.Save(target)
 
             End Using
@@ -53,7 +54,7 @@ Public Class fichier
         strsrc = enigma.Decoding(My.Settings.CheminAcces)
         strDest = strsrc.Substring(0, strsrc.Length - 3) & "vcb"
         
-        strBack = strsrc.Substring(0, strsrc.Length - 4) + "_dossiers\_sauvegarde.vcb"
+        strBack = strsrc.Substring(0, strsrc.Length - 4) + "_dossiers" & IO.Path.DirectorySeparatorChar & "_sauvegarde.vcb"
         If My.Computer.FileSystem.FileExists(strBack) Then
             My.Computer.FileSystem.DeleteFile(strBack)
         End If
@@ -79,7 +80,7 @@ Public Class fichier
         Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             'fichier système pour naviguer dans le module de navigation
-            strBack = strsrc.Substring(0, strsrc.Length - 4) + "_dossiers\_sytem.vc0"
+            strBack = strsrc.Substring(0, strsrc.Length - 4) + "_dossiers" & IO.Path.DirectorySeparatorChar & "_sytem.vc0"
 
             If My.Computer.FileSystem.FileExists(strBack) Then
 

@@ -362,7 +362,7 @@ Partial Class frmDSM4
             Me.lblDiag1.Name = "lblDiag1"
             Me.lblDiag1.Size = New System.Drawing.Size(594, 20)
             Me.lblDiag1.TabIndex = 2
-            Me.lblDiag1.Text = "trouble de l'adaption obessionnel"
+            Me.lblDiag1.Text = ""
             '
             'lblDiag2
             '

@@ -603,6 +603,7 @@ Public Class frmDSM4
         Consultations.lblSubDiag.Text = lblCle2.Text
         Consultations.lblPersonnalite.Text = lblCle3.Text
         Consultations.Affichediag(True)
+        Modified = False
         Me.Close()
     End Sub
 

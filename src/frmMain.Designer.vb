@@ -26,6 +26,7 @@ Partial Class frmMain
         Me.mnuOuvrirLeCabinet = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFermerCabinet = New System.Windows.Forms.ToolStripMenuItem()
         Me.RestaurerÀPartirDuneSauvegardeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ResetLicenceDEVToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnregistrementToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -71,7 +72,7 @@ Partial Class frmMain
         '
         'mnuMenu
         '
-        Me.mnuMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NouveauToolStripMenuItem, Me.mnuOuvrirLeCabinet, Me.mnuFermerCabinet, Me.RestaurerÀPartirDuneSauvegardeToolStripMenuItem, Me.ToolStripSeparator1, Me.ResetLicenceDEVToolStripMenuItem, Me.EnregistrementToolStripMenuItem, Me.VérifierMaLicenceToolStripMenuItem, Me.ToolStripMenuItem1, Me.QuitterToolStripMenuItem})
+        Me.mnuMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NouveauToolStripMenuItem, Me.mnuOuvrirLeCabinet, Me.mnuFermerCabinet, Me.RestaurerÀPartirDuneSauvegardeToolStripMenuItem, Me.OptionsToolStripMenuItem, Me.ToolStripSeparator1, Me.ResetLicenceDEVToolStripMenuItem, Me.EnregistrementToolStripMenuItem, Me.VérifierMaLicenceToolStripMenuItem, Me.ToolStripMenuItem1, Me.QuitterToolStripMenuItem})
         Me.mnuMenu.Name = "mnuMenu"
         Me.mnuMenu.Size = New System.Drawing.Size(50, 20)
         Me.mnuMenu.Text = "Menu"
@@ -103,6 +104,12 @@ Partial Class frmMain
         Me.RestaurerÀPartirDuneSauvegardeToolStripMenuItem.Name = "RestaurerÀPartirDuneSauvegardeToolStripMenuItem"
         Me.RestaurerÀPartirDuneSauvegardeToolStripMenuItem.Size = New System.Drawing.Size(259, 22)
         Me.RestaurerÀPartirDuneSauvegardeToolStripMenuItem.Text = "Restaurer à partir d'une sauvegarde"
+        '
+        'OptionsToolStripMenuItem
+        '
+        Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
+        Me.OptionsToolStripMenuItem.Size = New System.Drawing.Size(259, 22)
+        Me.OptionsToolStripMenuItem.Text = "Options"
         '
         'ToolStripSeparator1
         '
@@ -320,6 +327,7 @@ End Sub
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuFermerCabinet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EnregistrementToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents OpenFileAccess As System.Windows.Forms.OpenFileDialog

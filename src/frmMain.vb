@@ -646,6 +646,11 @@ Public Class frmMain
 
     End Sub
 
+    Private Sub OptionsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles OptionsToolStripMenuItem.Click
+        fPreference = frmPreference
+        fPreference.Show()
+    End Sub
+
     Private Sub frmMain_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing banner matching the one written in Load.
         log("======= Fin de la session VelriNix [ClassVelriNix.Version " & ClassVelriNix.Version & "] =======")
@@ -696,7 +701,7 @@ Public Class frmMain
         Help.ShowHelp(Me, My.Settings.helpfile, HelpNavigator.KeywordIndex, "Accueil")
     End Sub
 
-    Private Sub AssistanceTechniqueToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AssistanceTechniqueToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AssistanceTechniqueToolStripMenuItem.Click
 
         Try
             Process.Start(sitetech)
@@ -822,10 +827,10 @@ Public Class frmMain
             .InitialDirectory = My.Settings.LastFolderBackup
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 File = .FileName
+            Else
+                Exit Sub
             End If
         End With
-        ' A cancelled file dialog leaves File empty, and the empty string is still passed to
-        ' zip.isValide.
         If CBool(zip.isValide(File)) Then
             '###########################
             ' Choix de l'endroit ou vous voulez installer le fichier.
@@ -907,9 +912,8 @@ Public Class frmMain
     Private Sub Backup_label_Click(sender As System.Object, e As System.EventArgs) Handles Backup_label.Click
         ' ouvre le dossier de la dernière sauvegarde
         Dim path As String = My.Settings.LastFolderBackup
-        ' Everything after the last backslash is dropped, so "D:\Sauv\jeu" gives "D:\Sauv\". With
-        ' no backslash, LastIndexOf gives -1, the path becomes empty and nothing opens.
-        path = path.Substring(0, path.LastIndexOf("\") + 1)
+        ' The folder of the last backup: "D:\Sauv\jeu.zip" gives "D:\Sauv".
+        path = IO.Path.GetDirectoryName(path)
         If My.Computer.FileSystem.DirectoryExists(path) Then
             Process.Start(path)
         End If
@@ -921,7 +925,7 @@ Public Class frmMain
         Dim Bdd As String = Decoding(My.Settings.CheminAcces)
         ' Drops four characters (the dot and extension) and appends "_dossiers\". For example,
         ' "C:\Cab\cabinet.mdb" gives "C:\Cab\cabinet_dossiers\".
-        Dim RepertoireDossier As String = CStr(Bdd.Substring(0, Bdd.Length() - 4)) & "_dossiers" & "\"
+        Dim RepertoireDossier As String = CStr(Bdd.Substring(0, Bdd.Length() - 4)) & "_dossiers" & IO.Path.DirectorySeparatorChar
 
         ' mise à jour 15/10/2015 Barre d'etat.
         Console.WriteLine(RepertoireDossier)

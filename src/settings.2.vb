@@ -97,11 +97,11 @@ Public Class openWithMe
             ' logged and False is returned.
             If My.Computer.Registry.ClassesRoot.OpenSubKey(".vcb") Is Nothing Then
 
-                My.Computer.Registry.ClassesRoot.CreateSubKey(".vcb").SetValue("", "Fichier VelriNix", RegistryValueKind.String)
+                My.Computer.Registry.ClassesRoot.CreateSubKey(".vcb").SetValue("", "vcb", RegistryValueKind.String)
                 ' The clicked file is passed in quotes, so a path with spaces arrives whole as
                 ' argument 1 for GetArgument.
                 My.Computer.Registry.ClassesRoot.CreateSubKey("vcb\shell\open\command").SetValue("", Application.ExecutablePath + " " + Chr(34) + "%l" + Chr(34) + " ", RegistryValueKind.String)
-                My.Computer.Registry.ClassesRoot.CreateSubKey("vcb\DefaultIcon").SetValue("", Application.StartupPath() + "\clinic456.ico", RegistryValueKind.String)
+                My.Computer.Registry.ClassesRoot.CreateSubKey("vcb\DefaultIcon").SetValue("", IO.Path.Combine(Application.StartupPath(), "clinic456.ico"), RegistryValueKind.String)
 
                 Return True
 

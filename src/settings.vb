@@ -10,7 +10,7 @@ Public Class settings
     ''' Both folders are relative. completePathName appends namePath directly after the database
     ''' path minus its last four characters.
     ''' </summary>
-    Public Shared namePath As String = "_dossiers\_documents\"
+    Public Shared namePath As String = IO.Path.Combine("_dossiers", "_documents") & IO.Path.DirectorySeparatorChar
     Public Shared pathDocPatient As String = "_dossiers\_documents pour les patients\"
 
     Public Shared namefileDossier As String = "dossier.doc"
@@ -45,12 +45,12 @@ Public Class settings
 
             'Fichiers Modeles
 
-            Dim namefileFactureModele As String = pathFolder + "\" + namefileFacture
-            Dim namefileDossierModele As String = pathFolder + "\" + namefileDossier
-            Dim namefileAttestationModele As String = pathFolder + "\" + namefileAttestation
-            Dim namefileRelanceModele As String = pathFolder + "\" + namefileRelance
-            Dim namefileConsentementModele As String = pathFolder + "\" + namefileConsentement
-            Dim namefileReMiseModele As String = pathFolder + "\" + namefileRemise
+            Dim namefileFactureModele As String = IO.Path.Combine(pathFolder, namefileFacture)
+            Dim namefileDossierModele As String = IO.Path.Combine(pathFolder, namefileDossier)
+            Dim namefileAttestationModele As String = IO.Path.Combine(pathFolder, namefileAttestation)
+            Dim namefileRelanceModele As String = IO.Path.Combine(pathFolder, namefileRelance)
+            Dim namefileConsentementModele As String = IO.Path.Combine(pathFolder, namefileConsentement)
+            Dim namefileReMiseModele As String = IO.Path.Combine(pathFolder, namefileRemise)
 
             ' si un des fichiers modeles n'existe pas, on arrete tout.
             If My.Computer.FileSystem.FileExists(namefileDossierModele) = False Then
@@ -129,7 +129,7 @@ Public Class settings
 
                     ' si on veut le remplacer : on copy le fichier
 
-                    My.Computer.FileSystem.CopyFile(pathFolder + "\" + type, completePathName(type), True)
+                    My.Computer.FileSystem.CopyFile(IO.Path.Combine(pathFolder, type), completePathName(type), True)
 
                     ' The stored value is the bare file name with the comment "Chemin".
                     ' GetDocumentFileNameModel rebuilds the full path from it.
@@ -152,7 +152,7 @@ Public Class settings
                 ' si le modèle n'existe pas, on copy le fichier dans le répertoire défini par le path du VelriNix
 
             Else
-                My.Computer.FileSystem.CopyFile(pathFolder + "\" + type, completePathName(type), True)
+                My.Computer.FileSystem.CopyFile(IO.Path.Combine(pathFolder, type), completePathName(type), True)
 
                 If (My.Computer.FileSystem.FileExists(completePathName(type))) Then
                     ' on update avec son lien dans le répertoire windows

@@ -1938,7 +1938,7 @@ Public Class tit_editeur
 
         ' The header sets Verdana at \fs18, which is in half-points, so 9 pt. cotations.cotation
         ' is inserted raw, so it must already be valid RTF body text.
-        Dim cotationsrtf As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036{\fonttbl{\f0\fswiss\fprq2\fcharset0 Verdana;}{\f1\fswiss\fcharset0 Arial;}}{\*\generator Msftedit 5.41.15.1515;}\viewkind4\uc1\pard\f0\fs18 "
+        Dim cotationsrtf As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036{\fonttbl{\f0\fswiss\fprq2\fcharset0 Verdana;}{\f1\fswiss\fcharset0 Arial;}}{\colortbl ;\red255\green0\blue0;}{\*\generator Msftedit 5.41.15.1515;}\viewkind4\uc1\pard\f0\fs18 "
         cotationsrtf = cotationsrtf & cotations.cotation & "}"
 
         ' Pasting goes through the system clipboard, so the user's clipboard content is replaced.
@@ -1956,11 +1956,15 @@ Public Class tit_editeur
         Console.WriteLine("id Appelant : " & idAppelant.ToString)
 
         LoadDataSetXMLDataSample.Main()
-
+        ' No result for this login (or none that is scored): nothing is pasted.
+        If cotations.cotation = "" Then
+            langue.message(langue.label(504), MsgBoxStyle.Information)
+            Exit Sub
+        End If
 
         ' Same RTF header as the manual login path. This path uses id_client, which must be set
         ' before the editor is used.
-        Dim cotationsrtf As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036{\fonttbl{\f0\fswiss\fprq2\fcharset0 Verdana;}{\f1\fswiss\fcharset0 Arial;}}{\*\generator Msftedit 5.41.15.1515;}\viewkind4\uc1\pard\f0\fs18 "
+        Dim cotationsrtf As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036{\fonttbl{\f0\fswiss\fprq2\fcharset0 Verdana;}{\f1\fswiss\fcharset0 Arial;}}{\colortbl ;\red255\green0\blue0;}{\*\generator Msftedit 5.41.15.1515;}\viewkind4\uc1\pard\f0\fs18 "
         ' The current day, month and year are inserted without zero-padding, as day/month/year.
         cotationsrtf = cotationsrtf & "\b Date de passation : \b0 " & DateTime.Now.Day & "/" & DateTime.Now.Month & "/" & DateTime.Now.Year & "\par\par "
         cotationsrtf = cotationsrtf & cotations.cotation & "}"
@@ -2043,9 +2047,8 @@ Public Class tit_editeur
     End Sub
 
     Private Sub PersonnaliserToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PersonnaliserToolStripMenuItem.Click
-        ' Show returns immediately. LoadPreset therefore reads the settings as they are before any
-        ' edit made in that window.
-        preset.Show()
+        ' Shown modal, so LoadPreset reads the settings as that window left them.
+        preset.ShowDialog()
         LoadPreset()
     End Sub
 

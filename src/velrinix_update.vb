@@ -33,7 +33,7 @@ Public Class velrinix_update
 
     Private Function recupereInfoOnLine() As Boolean
         Dim site_ As String = ""
-        Dim url As String = ClassVelriNix.siteweb & "/update.php"
+        Dim url As String = ClassVelriNix.siteweb & "update.php"
         Try
             Dim webRequest As System.Net.HttpWebRequest
             webRequest = DirectCast(System.Net.WebRequest.Create(url), System.Net.HttpWebRequest)
@@ -82,7 +82,8 @@ Public Class velrinix_update
         Cursor.Current = Cursors.WaitCursor
         Try
             Dim unUri As Uri = New Uri(setupFileName)
-            My.Computer.Network.DownloadFile(url, setupFileName, "", "", True, 100, True, FileIO.UICancelOption.ThrowException)
+            ' Mono's progress dialog for DownloadFile cannot be built (NullReferenceException): no UI there.
+            My.Computer.Network.DownloadFile(url, setupFileName, "", "", Type.GetType("Mono.Runtime") Is Nothing, 100000, True, FileIO.UICancelOption.ThrowException)
             langue.message("108", vbExclamation)
             btnNext.Enabled = False
             ClassVelriNix.VelriNix_maj = True

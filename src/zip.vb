@@ -128,7 +128,7 @@ Public Class zip
     Public Shared Sub Initialize()
         Dim localpath As String = enigma.Decoding(My.Settings.CheminAcces)
         Dim Bddfilename As String = localpath.Substring(InStrRev(localpath, "\"), localpath.Length - InStrRev(localpath, "\"))
-        _LocalPath = localpath.Substring(0, localpath.Length - 4) & "_dossiers\" 'enleve le .vcb , met _dossiers\
+        _LocalPath = localpath.Substring(0, localpath.Length - 4) & "_dossiers" & IO.Path.DirectorySeparatorChar 'enleve le .vcb , met _dossiers\
         _zipfile = _LocalPath & "inactifs.zip"
 
     End Sub
@@ -152,11 +152,11 @@ Public Class zip
             If My.Computer.FileSystem.FileExists(target) = True Then IO.File.Delete(target)
 
             'Separe le filename_only de localpath
-            bddFilenameOnly = localpath.Substring(InStrRev(localpath, "\"), localpath.Length - InStrRev(localpath, "\"))
+            bddFilenameOnly = IO.Path.GetFileName(localpath)
             'Based on bddfilename_ONly
             DirZipFileName = bddFilenameOnly.Substring(0, bddFilenameOnly.Length - 4) & "_dossiers\"
 
-            _LocalPath = localpath.Substring(0, localpath.Length - 4) & "_dossiers\"
+            _LocalPath = localpath.Substring(0, localpath.Length - 4) & "_dossiers" & IO.Path.DirectorySeparatorChar
             _zipfile = _LocalPath & "inactifs.zip"
             ' The last three characters are replaced with "vcb", so the file added is always the
             ' .vcb next to the configured path.
@@ -237,7 +237,7 @@ Public Class zip
             ' Asks for confirmation only when a file with the same name already exists in
             ' targetfolder. Cancelling returns False before anything is extracted.
             For Each x In fileNames
-                filename = x.Substring(InStrRev(x, "\"), x.Length - InStrRev(x, "\"))
+                filename = IO.Path.GetFileName(x)
                 If NewBddEntryName = filename Then
                     If MsgBox("ATTENTION : Vous êtes sur le point de remplacer votre base de données " & filename & " par votre sauvegarde. Souhaitez vous continuer ?",
                               MsgBoxStyle.OkCancel, "Installation de votre sauvegarde") <> MsgBoxResult.Ok Then Return False
@@ -263,7 +263,7 @@ Public Class zip
             Cursor.Current = Cursors.Default
 
             'Modifie l'enregistrement du nouveau chemin de la bdd
-            My.Settings.CheminAcces = enigma.Encoding(targetfolder & "\" & NewBddEntryName.Substring(0, NewBddEntryName.Length - 3) & "vcb")
+            My.Settings.CheminAcces = enigma.Encoding(targetfolder & IO.Path.DirectorySeparatorChar & NewBddEntryName.Substring(0, NewBddEntryName.Length - 3) & "vcb")
             frmMain.Message456.Text = enigma.Decoding(My.Settings.CheminAcces)
             My.Settings.Acces = ""
 

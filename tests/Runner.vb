@@ -8,6 +8,7 @@ End Class
 
 Public Module Runner
     Public Work As String
+    Private Current As String, Deadline As Date
 
     <STAThread>
     Public Function Main(args As String()) As Integer
@@ -16,6 +17,18 @@ Public Module Runner
         Work = Path.Combine(Path.GetTempPath(), "velrinix-tests-" & Process.GetCurrentProcess().Id)
         Directory.CreateDirectory(Work)
         StartServer()
+        ' A test that hangs (a dialog nobody answers) ends the run with a failure instead of blocking it.
+        Dim watchdog As New Threading.Thread(Sub()
+                                                 Do
+                                                     Threading.Thread.Sleep(1000)
+                                                 Loop Until Now > Deadline
+                                                 Console.WriteLine("FAIL " & Current & ": no end after 120 s")
+                                                 StopServer()
+                                                 Console.WriteLine($"{passed} passed, {failed + 1} failed")
+                                                 _exit(1)
+                                             End Sub) With {.IsBackground = True}
+        Deadline = Now.AddSeconds(120)
+        watchdog.Start()
         AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception.ToString())
         Dim answering As New Timer With {.Interval = 50}
         AddHandler answering.Tick, AddressOf AnswerDialogs
@@ -26,6 +39,8 @@ Public Module Runner
                 Dim filter = If(args.Length = 0, "", If(args(0).EndsWith(".vcb"), ".Child", args(0)))
                 If Not (t.Name & "." & m.Name).Contains(filter) Or (filter = "" And m.Name.StartsWith("Child")) Then Continue For
                 Dim started = Now
+                Current = t.Name & "." & m.Name
+                Deadline = Now.AddSeconds(120)
                 Try
                     m.Invoke(Nothing, Nothing)
                     passed += 1

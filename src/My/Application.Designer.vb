@@ -18,5 +18,10 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.VelriNix.frmMain
         End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+        Protected Overrides Sub OnCreateSplashScreen()
+            Me.SplashScreen = Global.VelriNix.SplashWait
+        End Sub
     End Class
 End Namespace

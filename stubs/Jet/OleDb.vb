@@ -183,6 +183,7 @@ Namespace Global.System.Data.OleDb
             s = Regex.Replace(s, "\bDELETE\s+\*", "DELETE", I)
             s = Regex.Replace(s, "\bnow\b(?!\s*\()", "now()", I)
             s = Regex.Replace(s, "(?<![\w.\x01])(\d+(?:\.\d+)?)(?=[A-Za-z_])", "$1 ")       ' "2018and" -> "2018 and"
+            s = Regex.Replace(s, "\bBETWEEN\s+(\x01\d+\x02|[\d.]+)\s+AND\s+(\x01\d+\x02|[\d.]+)", "BETWEEN min($1, $2) AND max($1, $2)", I)  ' Jet takes the bounds in either order
             If Regex.IsMatch(s, "^\s*(CREATE|ALTER)\s", I) Then
                 s = Regex.Replace(s, "\bcounter\b", "INTEGER", I)                            ' INTEGER PRIMARY KEY auto-numbers
                 s = Regex.Replace(s, "\bmemo\b", "LONGTEXT", I)                              ' MEMO would get numeric affinity

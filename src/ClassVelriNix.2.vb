@@ -207,6 +207,8 @@ Public Class Navigateur
                     Dim champs As String
                     champs = Listechamps(ind)
                     objet.Text = DtsNav.Tables(0).Rows(courant)(champs).ToString
+                    ' Mono keeps a drop-down list's previous choice when Text is set to "": clear it as Windows does.
+                    If objet.Text <> "" AndAlso DtsNav.Tables(0).Rows(courant)(champs).ToString = "" Then objet.SelectedIndex = -1
                 End If
 
                 If TypeOf ListeObjet(ind) Is MaskedTextBox Then
@@ -432,6 +434,7 @@ Public Class ObjMaj
                 objet = ListeObjet(ind)
                 val = ListeValDefaut(ind)
                 objet.Text = val
+                If objet.Text <> val Then objet.SelectedIndex = -1   ' Mono keeps a drop-down list's previous choice for ""
             End If
 
             If TypeOf ListeObjet(ind) Is MaskedTextBox Then
@@ -817,7 +820,7 @@ Public Class patient
                 ' invalid and clears it.
                 _sexe = value.ToString()(0)
                 colorForm("sexe", False)
-                If _sexe = "" Then
+                If _sexe = ChrW(0) Then
 
                     MsgErreur += langue.label(369) & vbCr
                     Erreur = True

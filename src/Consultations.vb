@@ -511,7 +511,7 @@ Public Class Consultations
         p.Nom = txtNom.Text
         p.Prenom = txtPrenom.Text
         p.DateNaissance = dtpDateNaiss.Value.Date
-        If cboSexe.Text <> "" Then p.Sexe = cboSexe.Text
+        p.Sexe = cboSexe.Text
         p.TelPrincipal = TxtTelPort.Text
         p.TelSecondaire = txtTelFixe.Text
         p.Email = txtEMail.Text
@@ -519,11 +519,6 @@ Public Class Consultations
         p.Origine = cboCodeOrigine.Text
         p.Motif = txtMotifConsult.Text
         p.DatePremConsultation = dtpDatePremConsult.Value.Date
-        If cboSexe.Text = "" Then
-            p.Erreur = True
-            p.MsgErreur &= langue.label(369) & vbCr
-            cboSexe.BackColor = p.ErrColor
-        End If
         If p.Erreur Then
             langue.message(p.MsgErreur, MsgBoxStyle.Exclamation)
             Exit Sub
@@ -748,8 +743,8 @@ Public Class Consultations
     ''' <summary>Attachments folder of the patient: "base_dossiers\Nom_Prenom", as zip.vb names it.</summary>
     Private Function DossierPJ() As String
         Dim chemin As String = enigma.Decoding(My.Settings.CheminAcces)
-        chemin = chemin.Substring(0, chemin.Length - 4) & "_dossiers\" & txtNom.Text.Trim & "_" & txtPrenom.Text.Trim
-        If Not IO.Directory.Exists(chemin) Then IO.Directory.CreateDirectory(chemin)
+        chemin = IO.Path.Combine(chemin.Substring(0, chemin.Length - 4) & "_dossiers", txtNom.Text.Trim & "_" & txtPrenom.Text.Trim)
+        IO.Directory.CreateDirectory(chemin)
         Return chemin
     End Function
 
@@ -767,7 +762,7 @@ Public Class Consultations
         Using dlg As New OpenFileDialog With {.Title = langue.label(155), .Filter = langue.label(156)}
             If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
             Try
-                IO.File.Copy(dlg.FileName, DossierPJ() & "\" & IO.Path.GetFileName(dlg.FileName), True)
+                IO.File.Copy(dlg.FileName, IO.Path.Combine(DossierPJ(), IO.Path.GetFileName(dlg.FileName)), True)
             Catch ex As Exception
                 langue.message(ex.Message, MsgBoxStyle.Exclamation)
             End Try

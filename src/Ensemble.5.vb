@@ -89,7 +89,6 @@ Partial Public Class ensemble
             .BackgroundColor = System.Drawing.Color.White
             .BorderStyle = BorderStyle.FixedSingle
 
-            .AutoSize = True
 
 
             ' DÉTERMINATION DE LA PLAGE DES ANNEES A SUPERVISER ************************************************************** 

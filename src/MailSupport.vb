@@ -125,7 +125,7 @@ Public Class MailSupport
                     ' "C:\data\base.mdb" gives "C:\data\base_dossiers\_sytem.vc0". A path shorter
                     ' than four characters throws. Keep in step with
                     ' CheckBox_attachebackupfile_CheckedChanged.
-                    Dim nameBackup As String = cibleSavefolder.Substring(0, cibleSavefolder.Length - 4) + "_dossiers" & IO.Path.DirectorySeparatorChar & "_sytem.vc0"
+                    Dim nameBackup As String = cibleSavefolder.Substring(0, cibleSavefolder.Length - 4) + "_dossiers\_sytem.vc0"
                     If My.Computer.FileSystem.FileExists(nameBackup) Then
                         Dim send As Attachment = New Attachment(nameBackup)
                         _Message.Attachments.Add(send)
@@ -538,7 +538,7 @@ Public Class MailSupport
             cibleSavefolder = Decoding(My.Settings.CheminAcces)
             ' Same derivation as in SendRapport, e.g. "C:\data\base.mdb" gives
             ' "C:\data\base_dossiers\_sytem.vc0".
-            nameBackup = cibleSavefolder.Substring(0, cibleSavefolder.Length - 4) + "_dossiers" & IO.Path.DirectorySeparatorChar & "_sytem.vc0"
+            nameBackup = cibleSavefolder.Substring(0, cibleSavefolder.Length - 4) + "_dossiers\_sytem.vc0"
 
             If (CheckBox_attachebackupfile.Checked) Then
                 ' When no backup file exists, nothing is shown and the box stays checked.

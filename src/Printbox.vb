@@ -74,11 +74,11 @@ Public NotInheritable Class PrintBox
         TEXTE += " Premi\'e8re consultation\~: " & ds.Tables(0).Rows(0).Item("DatePremConsult").ToString.Substring(0, 10) & " \endash " & " ag\'e9(e) aujourd\rquote hui de " & AGE & " ans \endash " & " \par\pard\sa200\sl276\slmult1"
 
         If chk_demande.Checked = True Then
-            TEXTE += ds2.Tables(0).Rows.Count.ToString & "\b Motif de la premi\'e8re consultation\b0\~: " & ds.Tables(0).Rows(0).Item("MotifConsult").ToString & "\par"
+            TEXTE += "\b Motif de la premi\'e8re consultation\b0\~: " & ds.Tables(0).Rows(0).Item("MotifConsult").ToString & "\par"
         End If
 
         Dim Keywords As String = ds.Tables(0).Rows(0).Item("V3_notes").ToString
-        If Keywords.Trim <> "" Then TEXTE += "\b Keywords \b0\~: " & Keywords
+        If Keywords.Trim <> "" Then TEXTE += "\b Keywords \b0\~: " & Keywords & "\par"
 
 
         '==== diagnostic ====
@@ -108,7 +108,7 @@ Public NotInheritable Class PrintBox
             Dim TRIGG As String = ds.Tables(0).Rows(0).Item("V5_trigger").ToString
             Dim STRUC As String = ds.Tables(0).Rows(0).Item("V5_structure").ToString
 
-            TEXTE += "\viewkind4\uc1\pard\f0\fs20\b Analyse fonctionnelle diachronique : \bo\n"
+            TEXTE += "\viewkind4\uc1\pard\f0\fs20\b Analyse fonctionnelle diachronique : \b0\par "
             TEXTE += "\b Motivation : \b0" & PRIMU & " | "
             TEXTE += "\b Maladie physique : \b0" & ANTEC & " | "
             TEXTE += "\b Traitement précédent : \b0" & TRAIT & " | "
@@ -262,13 +262,11 @@ Public NotInheritable Class PrintBox
                         RemTarif = TMPtable.Rows(X)(3).ToString
                     End If
                     If X < CShort(MaskedTextBoxNseances.Text) Then
-                        TexteAimprimer = MyString
+                        TexteAimprimer = MyString & "}"
                     End If
 
                     X += 1
                 Next
-
-                MyString += "}"
             End If
         End If
 

@@ -569,7 +569,6 @@ Partial Public Class ensemble
         dgv_Stat.BackgroundColor = Color.White
         dgv_Stat.BorderStyle = BorderStyle.FixedSingle
 
-        dgv_Stat.AutoSize = True
 
         ' Maximum is Count-1 because the loop value starts at 0 and ends at Count-1.
         My.Forms.ensemble.ProgressBarStat.Maximum = dts.Tables(0).Rows.Count - 1

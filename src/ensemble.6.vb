@@ -137,7 +137,6 @@ Partial Public Class ensemble
             .AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
             .BackgroundColor = Color.White
             .BorderStyle = BorderStyle.FixedSingle
-            .AutoSize = True
             .DataSource = dtt
 
             .Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -186,7 +185,6 @@ Partial Public Class ensemble
             .AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
             .BackgroundColor = Color.White
             .BorderStyle = BorderStyle.FixedSingle
-            .AutoSize = True
 
             .Columns.Add("therapie", "Référentiel")
             .Columns.Add("pourcentage", "Pourcentage")
@@ -245,7 +243,6 @@ Partial Public Class ensemble
             .AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
             .BackgroundColor = Color.White
             .BorderStyle = BorderStyle.FixedSingle
-            .AutoSize = True
 
             .Columns.Add("diagnostic", "Mon diagnostic")
             .Columns.Add("pourcentage", "Pourcentage")
@@ -302,7 +299,6 @@ Partial Public Class ensemble
             .AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
             .BackgroundColor = Color.White
             .BorderStyle = BorderStyle.FixedSingle
-            .AutoSize = True
 
             .Columns.Add("origine", "Origine du patient")
             .Columns.Add("pourcentage", "Pourcentage")

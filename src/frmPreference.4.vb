@@ -39,6 +39,7 @@ Partial Public Class frmPreference
             TextBoxPracticeID.Enabled = True
             TextBoxLogin.Enabled = True
             TextBoxPassword.Enabled = True
+            ButtonSaveDokiliko.Enabled = True
 
             ' My.Settings changes here stay in memory until the Save in frmPreference_FormClosed.
             My.Settings.SyncDokiliko = True
@@ -48,8 +49,6 @@ Partial Public Class frmPreference
             TextBoxPracticeID.Enabled = False
             TextBoxLogin.Enabled = False
             TextBoxPassword.Enabled = False
-            ' The save button is disabled on uncheck, but checking the box does not enable it
-            ' again here.
             ButtonSaveDokiliko.Enabled = False
 
             My.Settings.SyncDokiliko = False
@@ -99,10 +98,10 @@ Partial Public Class frmPreference
 
     Private Sub BtnBdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnBdd.Click
         Dim dir As String = enigma.Decoding(My.Settings.CheminAcces)
-        ' This keeps everything up to and including the last backslash, so the folder is opened
-        ' rather than the file. With no backslash, InStrRev returns 0, dir becomes empty, and the
+        ' This keeps everything up to and including the last separator, so the folder is opened
+        ' rather than the file. With no separator, InStrRev returns 0, dir becomes empty, and the
         ' Catch absorbs the failed start.
-        dir = Mid(dir, 1, InStrRev(dir, "\"))
+        dir = Mid(dir, 1, InStrRev(dir, IO.Path.DirectorySeparatorChar))
         Try
             System.Diagnostics.Process.Start(dir)
         Catch ex As Exception
@@ -477,9 +476,9 @@ Partial Public Class frmPreference
 
     Private Sub OuvrirLeDossierDeSauvegardeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OuvrirLeDossierDeSauvegardeToolStripMenuItem.Click
         Dim path As String = My.Settings.LastFolderBackup
-        ' The + 1 keeps the trailing backslash. With no backslash, LastIndexOf returns -1, the
+        ' The + 1 keeps the trailing separator. With no separator, LastIndexOf returns -1, the
         ' path becomes empty, DirectoryExists fails and nothing opens.
-        path = path.Substring(0, path.LastIndexOf("\") + 1)
+        path = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
         If My.Computer.FileSystem.DirectoryExists(path) Then
             Process.Start(path)

@@ -217,7 +217,6 @@ Partial Public Class frmPreference
             .DataSource = Nothing : .Rows.Clear() : .Columns.Clear()
 
             .ReadOnly = True
-            .AutoResizeColumnHeadersHeight()
             .RowHeadersVisible = False
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .RowsDefaultCellStyle.ForeColor = Color.Black
@@ -231,6 +230,7 @@ Partial Public Class frmPreference
 
 
             .DataSource = dtt
+            .AutoResizeColumnHeadersHeight()
             ' The occurrences column is typed Int32, so it sorts by number, with the most used
             ' keywords first.
             .Sort(.Columns(1), System.ComponentModel.ListSortDirection.Descending)

@@ -68,6 +68,7 @@ Public Module Runner
     Public Answers As New Queue(Of DialogResult)
     Public Dialogs As New List(Of Func(Of Form, Boolean))
     Public Errors As New List(Of String)
+    Private waiting As New Dictionary(Of Form, Date)
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
@@ -77,9 +78,16 @@ Public Module Runner
                 Shown.Add(f.Text & ": " & text.GetValue(f))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
             ElseIf f.Modal Then
+                Dim answered = False
                 For Each d In Dialogs.ToList()
-                    If d(f) Then Dialogs.Remove(d) : Exit For
+                    If d(f) Then Dialogs.Remove(d) : answered = True : Exit For
                 Next
+                ' A modal window no test answers is cancelled after a few seconds, so the run goes on.
+                If Not answered AndAlso Not waiting.ContainsKey(f) Then waiting(f) = Now
+                If Not answered AndAlso Now - waiting(f) > TimeSpan.FromSeconds(3) Then
+                    Shown.Add("cancelled: " & f.Name)
+                    f.DialogResult = DialogResult.Cancel
+                End If
             End If
         Next
     End Sub

@@ -132,6 +132,21 @@ Public Module PracticeFileLife
         Check(AppSettings.CheminAcces = "" And AppSettings.Acces = "", "path and password cleared")
     End Sub
 
+    <Fact> Public Sub QuitEncryptsAndClosesMainWindow()
+        Dim vcb = MakeVcb("quitter", "secret77")
+        OpenWith(vcb, "secret77")
+        Dim f = Spine.MainWindow()
+        f.QuitterToolStripMenuItem.PerformClick()
+        Check(Pump(Function() f.IsDisposed), "main window closed")
+        Check(File.Exists(vcb) And Not File.Exists(Path.ChangeExtension(vcb, ".mdb")), "only x.vcb remains after Quitter")
+    End Sub
+
+    <Fact> Public Sub FreeTextMessagesShow()
+        Shown.Clear()
+        langue.message("Impossible d'ouvrir le navigateur", MsgBoxStyle.Exclamation)
+        Check(Shown.Any(Function(s) s.EndsWith("Impossible d'ouvrir le navigateur")), "free text shown")
+    End Sub
+
     <Fact> Public Sub WrongPasswordLeavesFileIntact()
         Dim vcb = MakeVcb("mauvais", "secret77")
         Dim before = File.ReadAllBytes(vcb)

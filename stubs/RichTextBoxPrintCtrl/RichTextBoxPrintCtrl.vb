@@ -10,6 +10,20 @@ Namespace Global.RichTextBoxPrintCtrl.RichTextBoxPrintCtrl
 
         Public WithEvents PrintDocument As New Global.System.Drawing.Printing.PrintDocument
         Private _text As String, _pos As Integer
+        ' A format of its own: under Mono, StringFormat.GenericTypographic is one shared object that the
+        ' framework's own controls change (NoWrap), so the lines would no longer wrap in the margins.
+        Private ReadOnly _format As New Drawing.StringFormat(Drawing.StringFormatFlags.LineLimit)
+
+        ' Windows reads an RTF string as ANSI text, Mono's RichTextBox as ASCII (other characters become "?"):
+        ' characters past 127 written as they are, not as \'xx, are handed over as \uN? instead.
+        Public Shadows Property Rtf As String
+            Get
+                Return MyBase.Rtf
+            End Get
+            Set(value As String)
+                MyBase.Rtf = Global.System.Text.RegularExpressions.Regex.Replace(value, "[^\x00-\x7F]", Function(m) "\u" & AscW(m.Value) & "?")
+            End Set
+        End Property
 
         Public Sub SelPrint()
             PrintDocument.Print()
@@ -23,8 +37,8 @@ Namespace Global.RichTextBoxPrintCtrl.RichTextBoxPrintCtrl
         Private Sub PrintDocument_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument.PrintPage
             Dim chars, lines As Integer
             Dim rest = _text.Substring(_pos)
-            e.Graphics.MeasureString(rest, Font, e.MarginBounds.Size, Drawing.StringFormat.GenericTypographic, chars, lines)
-            e.Graphics.DrawString(rest.Substring(0, chars), Font, Drawing.Brushes.Black, e.MarginBounds, Drawing.StringFormat.GenericTypographic)
+            e.Graphics.MeasureString(rest, Font, e.MarginBounds.Size, _format, chars, lines)
+            e.Graphics.DrawString(rest.Substring(0, chars), Font, Drawing.Brushes.Black, e.MarginBounds, _format)
             _pos += chars
             e.HasMorePages = chars > 0 AndAlso _pos < _text.Length
         End Sub

@@ -3,7 +3,8 @@
 ' It listens on 127.0.0.1 only and answers from the data files below, in the shapes the program parses.
 '
 ' Command line:  mono VelriNixServer.exe <httpPort> <smtpPort> <dataDir> <mailOutDir>
-' Prints "ready" once both ports listen, then one line per request. Stop it by killing its process.
+' Prints "ready" on stdout once both ports listen, then one line per request on stderr (so a caller that
+' stops reading stdout never blocks it). Stop it by killing its process.
 '
 ' HTTP: the route is the last segment of the path, so any base address works
 ' (settings point at http://127.0.0.1:<httpPort>/~velrinix/, /~pratiques/, /api/v1, ...).
@@ -172,7 +173,7 @@ Module Server
             type = "text/plain; charset=utf-8"
             body = Encoding.UTF8.GetBytes(ex.Message)
         End Try
-        Console.WriteLine(req.HttpMethod & " " & req.RawUrl & " -> " & status)
+        Console.Error.WriteLine(req.HttpMethod & " " & req.RawUrl & " -> " & status)
         Try
             ctx.Response.StatusCode = status
             ctx.Response.ContentType = type
@@ -353,7 +354,7 @@ Module Server
                         Dim name As String = Path.Combine(mailDir, Date.Now.ToString("yyyyMMdd-HHmmss-fff", Inv) & "-" & Interlocked.Increment(mailCount) & ".eml")
                         File.WriteAllText(name & ".tmp", sb.ToString(), Latin1)
                         File.Move(name & ".tmp", name)
-                        Console.WriteLine("SMTP mail from " & from & " to " & String.Join(", ", rcpt) & " -> " & name)
+                        Console.Error.WriteLine("SMTP mail from " & from & " to " & String.Join(", ", rcpt) & " -> " & name)
                         w.WriteLine("250 OK queued as " & Path.GetFileName(name))
                     Case "RSET"
                         from = "" : rcpt.Clear()
@@ -368,7 +369,7 @@ Module Server
                 End Select
             Loop
         Catch ex As Exception
-            Console.WriteLine("SMTP session error: " & ex.Message)
+            Console.Error.WriteLine("SMTP session error: " & ex.Message)
         Finally
             client.Close()
         End Try

@@ -207,8 +207,7 @@ Public Class Navigateur
                     Dim champs As String
                     champs = Listechamps(ind)
                     objet.Text = DtsNav.Tables(0).Rows(courant)(champs).ToString
-                    ' Mono keeps a drop-down list's previous choice when Text is set to "": clear it as Windows does.
-                    If objet.Text <> "" AndAlso DtsNav.Tables(0).Rows(courant)(champs).ToString = "" Then objet.SelectedIndex = -1
+                    If DtsNav.Tables(0).Rows(courant)(champs).ToString = "" Then objet.SelectedIndex = -1   ' Mono keeps a drop-down list's previous choice for ""
                 End If
 
                 If TypeOf ListeObjet(ind) Is MaskedTextBox Then
@@ -434,7 +433,7 @@ Public Class ObjMaj
                 objet = ListeObjet(ind)
                 val = ListeValDefaut(ind)
                 objet.Text = val
-                If objet.Text <> val Then objet.SelectedIndex = -1   ' Mono keeps a drop-down list's previous choice for ""
+                If val = "" Then objet.SelectedIndex = -1   ' Mono keeps a drop-down list's previous choice for ""
             End If
 
             If TypeOf ListeObjet(ind) Is MaskedTextBox Then

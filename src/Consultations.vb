@@ -873,7 +873,7 @@ Public Class Consultations
 #Region "Fermeture"
 
     ''' <summary>
-    ''' End of the session: unsaved card (message 32) and tabs, editors closed, then the working
+    ''' End of the session: unsaved card (message 32) and tabs closed, then the working
     ''' .mdb is encrypted back to .vcb and deleted (fichier.CryptFile), and the backup reminder
     ''' offers a backup once the .vcb exists.
     ''' </summary>

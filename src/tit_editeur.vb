@@ -1939,7 +1939,8 @@ Public Class tit_editeur
         ' The header sets Verdana at \fs18, which is in half-points, so 9 pt. cotations.cotation
         ' is inserted raw, so it must already be valid RTF body text.
         Dim cotationsrtf As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036{\fonttbl{\f0\fswiss\fprq2\fcharset0 Verdana;}{\f1\fswiss\fcharset0 Arial;}}{\colortbl ;\red255\green0\blue0;}{\*\generator Msftedit 5.41.15.1515;}\viewkind4\uc1\pard\f0\fs18 "
-        cotationsrtf = cotationsrtf & cotations.cotation & "}"
+        ' Characters beyond ASCII go as \uN? (the report is written raw; Mono's RTF reader reads no raw accents).
+        cotationsrtf = cotationsrtf & String.Concat(cotations.cotation.Select(Function(ch) If(AscW(ch) > 127, "\u" & AscW(ch) & "?", ch.ToString))) & "}"
 
         ' Pasting goes through the system clipboard, so the user's clipboard content is replaced.
         Clipboard.SetData(DataFormats.Rtf, cotationsrtf)
@@ -1967,7 +1968,8 @@ Public Class tit_editeur
         Dim cotationsrtf As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036{\fonttbl{\f0\fswiss\fprq2\fcharset0 Verdana;}{\f1\fswiss\fcharset0 Arial;}}{\colortbl ;\red255\green0\blue0;}{\*\generator Msftedit 5.41.15.1515;}\viewkind4\uc1\pard\f0\fs18 "
         ' The current day, month and year are inserted without zero-padding, as day/month/year.
         cotationsrtf = cotationsrtf & "\b Date de passation : \b0 " & DateTime.Now.Day & "/" & DateTime.Now.Month & "/" & DateTime.Now.Year & "\par\par "
-        cotationsrtf = cotationsrtf & cotations.cotation & "}"
+        ' Characters beyond ASCII go as \uN? (the report is written raw; Mono's RTF reader reads no raw accents).
+        cotationsrtf = cotationsrtf & String.Concat(cotations.cotation.Select(Function(ch) If(AscW(ch) > 127, "\u" & AscW(ch) & "?", ch.ToString))) & "}"
 
         Clipboard.SetData(DataFormats.Rtf, cotationsrtf)
         titRichTxtCtrl.Paste()

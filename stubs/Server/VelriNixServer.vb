@@ -214,6 +214,7 @@ Module Server
 
     ' GetXML.Scores → My Documents\results.xml → LoadDataSetXMLDataSample / cotations.
     Function Scores(login As String) As String
+        login = login.Substring(login.IndexOf("|"c) + 1) ' the program asks for idadmin|login, as for getUser.php
         Dim rows = Records("scores.txt").Where(Function(r) r(0) = login) _
             .OrderBy(Function(r) CInt(r(2))).ThenBy(Function(r) CInt(r(3))).ToList()
         If rows.Count = 0 Then Throw New HttpError(404, "no results for this login")

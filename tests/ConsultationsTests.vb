@@ -234,9 +234,10 @@ Public Module ConsultationsTests
         ' Doors to windows that stay open beside the working window.
         c.mnuHonoraires.PerformClick()
         c.mnuAbsences.PerformClick()
+        Dim licensed = ClassVelriNix.AccesQuestionnaires
         ClassVelriNix.AccesQuestionnaires = True           ' the licensed branch
         c.mnuQuestionnaire.PerformClick()
-        ClassVelriNix.AccesQuestionnaires = False
+        ClassVelriNix.AccesQuestionnaires = licensed
         c.btnRapport.PerformClick()
         Pump(Function() False, 1)
         For Each t In {GetType(honoraires), GetType(absences), GetType(FormNavigateur), GetType(ensemble)}

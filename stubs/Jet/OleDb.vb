@@ -89,9 +89,16 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function Fill(dataSet As DataSet, srcTable As String) As Integer
+            Dim existed = dataSet.Tables.Contains(srcTable)
             Using c = SelectCommand.ToSqlite(), a As New SqliteDataAdapter(c)
-                Return a.Fill(dataSet, srcTable)
+                Fill = a.Fill(dataSet, srcTable)
             End Using
+            ' Jet names a computed column Expr1000, Expr1001... (the code maps Expr1000 to "Patient").
+            If existed OrElse Not dataSet.Tables.Contains(srcTable) Then Return Fill
+            Dim n = 1000
+            For Each col As DataColumn In dataSet.Tables(srcTable).Columns
+                If Not Regex.IsMatch(col.ColumnName, "^\w+$") Then col.ColumnName = "Expr" & n : n += 1
+            Next
         End Function
 
         ' Jet reports a Memo column with MaxLength 536870910 (SQLite gives Integer.MaxValue), a Text(n) column with n.

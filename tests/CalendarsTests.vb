@@ -21,14 +21,7 @@ Public Module Calendars
 
     Private Sub ClosePractice()
         AppSettings.SyncOutlook = False : AppSettings.SyncGCal = False : AppSettings.SyncDokiliko = False
-        Dim noBackup As Func(Of Form, Boolean) = Function(f)
-                                                     If Not TypeOf f Is ManualBackup Then Return False
-                                                     f.DialogResult = DialogResult.Cancel
-                                                     Return True
-                                                 End Function
-        Dialogs.Add(noBackup)                             ' the backup reminder on closing
-        Spine.MainWindow().mnuFermerCabinet.PerformClick()
-        Dialogs.Remove(noBackup)
+        ClosePracticeFile()
     End Sub
 
     ' Outils > Gestionnaire de File Active in the working window: returns the names listed; act runs while it is shown.

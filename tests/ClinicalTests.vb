@@ -5,7 +5,7 @@ Public Module Clinical
 
     ' A practice file with one patient (diagnosis keys given), its diagnosis edition set, opened in the working window.
     Private Function Practice(name As String, edition As String, main As String, secondary As String, personality As String) As Consultations
-        If AppForms.Consultations.Visible Then CloseFile() ' left open by a failed test
+        If AppForms.Consultations.Visible Then ClosePracticeFile() ' left open by a failed test
         Dim vcb = MakeVcb(name, "secret77", String.Format(PATIENT, main, secondary, personality) &
                           "UPDATE settings SET valeur='" & edition & "' WHERE nom_variable='referentielDiagnostic'")
         OpenWith(vcb, "secret77")
@@ -15,17 +15,6 @@ Public Module Clinical
     End Function
 
     ' Fichier > Vérouiller, declining the backup reminder that may show on closing.
-    Private Sub CloseFile()
-        Dim decline As Func(Of Form, Boolean) = Function(f)
-                                                    If Not TypeOf f Is ManualBackup Then Return False
-                                                    f.DialogResult = DialogResult.Cancel
-                                                    Return True
-                                                End Function
-        Dialogs.Add(decline)
-        Spine.MainWindow().mnuFermerCabinet.PerformClick()
-        Dialogs.Remove(decline)
-    End Sub
-
     Private Function Column(name As String) As String
         Return Consultations.Lire("SELECT " & name & " FROM PatientNew")
     End Function
@@ -81,7 +70,7 @@ Public Module Clinical
         Check(Not Shown.Any(Function(s) s.Contains("reporter")), "closing does not ask again after reporting")
         Check(c.lblDiagnostic.Text.Contains("Trouble panique sans agoraphobie") And c.lblDiagnostic.Text.Contains("Personnalité borderline"), "labels on the card: " & c.lblDiagnostic.Text)
         Check(Column("MainDiag") = "254" And Column("SubDiag") = "249" And Column("personnalite") = "397", "saved with the patient: " & Column("MainDiag") & Column("SubDiag") & Column("personnalite") & String.Join("|", Shown))
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub DsmVPickerFindsModifiesSavesAndSearchesTheWeb()
@@ -108,7 +97,7 @@ Public Module Clinical
                 Shown.Clear()
             End Sub)
         Check(Not Shown.Any(Function(s) s.Contains("reporter")), "closing does not ask again after saving")
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub DiagnosisLabelsFollowTheFileEdition()
@@ -116,10 +105,10 @@ Public Module Clinical
         Dim row = CType(c.dgvPatients.DataSource, DataTable).Rows(0)
         Check(row("AxeI").ToString = "Trouble panique sans agoraphobie" And row("AxeII").ToString = "Personnalité borderline", "patient list labels")
         Check(DSM.Desease("271").Length = 70 And DSM.Desease("271").EndsWith("...") And DSM.Desease("9999") = "Non spécifié", "long labels cut, unknown keys")
-        CloseFile()
+        ClosePracticeFile()
         Practice("libelles5", "DSM5", "21", "NS", "NS")
         Check(DSM.Desease("21") = "Schizophrénie", "DSM 5 labels on a DSM 5 file")
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub MigrationRewritesDsmIVKeysOnce()
@@ -137,7 +126,7 @@ Public Module Clinical
             End Sub)
         Check(Column("MainDiag") = "50" And Column("SubDiag") = "229" And Column("personnalite") = "NS", "keys rewritten once")
         Check(settings.GetValue_settings("referentielDiagnostic") = "DSM5" And c.lblDiagnostic.Text.Contains("Trouble panique" & vbCrLf), "file now DSM 5: " & c.lblDiagnostic.Text)
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub MigrationLeavesADsmVFileAlone()
@@ -145,7 +134,7 @@ Public Module Clinical
         Shown.Clear()
         Through(Of FormMigration)(c.mnuMigration, Sub(f) f.Button_migrationDSM.PerformClick())
         Check(Shown.Any(Function(s) s.Contains("est le DSM V")) And Column("MainDiag") = "254", "nothing changed: " & String.Join("|", Shown))
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub TherapyAndOwnDiagnosisListsAddEditDelete()
@@ -178,7 +167,7 @@ Public Module Clinical
                 f.DGV_therapie.CurrentCell = f.DGV_therapie.Rows(0).Cells(1)
             End Sub)
         Check(c.cbo_mydiag.Items.Contains("Burn-out"), "own diagnosis added to the combo")
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub OriginsListAddsRefusesDuplicateAndDeletes()
@@ -203,7 +192,7 @@ Public Module Clinical
                 Check(Consultations.Lire("SELECT count(*) FROM Origines WHERE CodeOrigine IN ('PS', 'MT')") = "1", "unused origin deleted, used one kept")
             End Sub)
         Check(c.cboCodeOrigine.Items.Contains("Annuaire") And Not c.cboCodeOrigine.Items.Contains("Psychiatre"), "origin combo refilled")
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub HelpPopupShowsActiveFileTopics()

@@ -22,13 +22,6 @@ Public Module ConsultationsTests
     End Function
 
     ' Fichier > Vérouiller, with no backup reminder due.
-    Public Sub ClosePractice()
-        Dim due = AppSettings.MakeManualBackup
-        AppSettings.MakeManualBackup = False
-        Spine.MainWindow().mnuFermerCabinet.PerformClick()
-        AppSettings.MakeManualBackup = due
-    End Sub
-
     Public Function Db(sql As String) As String
         Return Global.VelriNix.SQL.read(sql).ToString
     End Function
@@ -61,7 +54,7 @@ Public Module ConsultationsTests
         c.btnChercher.PerformClick()
         Check(g.Rows.Count = 1 AndAlso g.Rows(0).Cells("Nom").Value = "DUPONT", "keyword")
         c.txtKeyword.Text = ""
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub AdvancedSearchFiltersTheListAndKeepsItsRules()
@@ -81,7 +74,7 @@ Public Module ConsultationsTests
         ClassVelriNix.AdvancedUser = False
         Check(s.debug_container.Visible, "SQL console for the advanced user")
         s.Close()
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub PatientCardNewSavedEditedNavigatedDeleted()
@@ -104,7 +97,7 @@ Public Module ConsultationsTests
         Answers.Enqueue(DialogResult.Yes)
         c.mnuSupprimer.PerformClick()
         Check(Db("select count(*) from PatientNew where PatientID=4") = "0" And c.dgvPatients.Rows.Count = 2, "deleted")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub DeletingAPatientWithSessionsIsGuarded()
@@ -118,7 +111,7 @@ Public Module ConsultationsTests
         c.mnuSupprimer.PerformClick()
         Check(Shown.Count = 2 AndAlso Shown(0).Contains("fermez l'onglet") And Shown(1).Contains("consultations sont encore"), "messages 85 and 83: " & String.Join("|", Shown))
         Check(Db("select count(*) from PatientNew where PatientID=1") = "1" And Db("select count(*) from ConsultationNew") = "3", "nothing deleted")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub EmptyNameSexAndBadPhoneAreRefusedAndColoured()
@@ -132,7 +125,7 @@ Public Module ConsultationsTests
         Check(c.txtNom.BackColor = Color.LightBlue And c.TxtTelPort.BackColor = Color.LightBlue And c.cboSexe.BackColor = Color.LightBlue And c.txtPrenom.BackColor = Color.White, "wrong fields coloured")
         Check(Db("select count(*) from PatientNew") = "3" And c.MajPatient.mode = "insert", "nothing written")
         c.btnAnnulerFiche.PerformClick()
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub ClosingAFileZipsItsDocumentsReopeningRestoresThem()
@@ -147,7 +140,7 @@ Public Module ConsultationsTests
         c.mnuActif.PerformClick()
         Check(Db("select count(*) from PatientNew where PatientID=2 and Actif=true") = "1", "file reopened")
         Check(File.ReadAllText(Path.Combine(docs, "bilan.txt")) = "bilan", "documents back")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub FavouritesMarkMenuAndColour()
@@ -162,7 +155,7 @@ Public Module ConsultationsTests
         Check(c.LblSaveID.Text = "2" And c.TabControl1.SelectedTab Is c.TabPageDetail, "menu opens the card")
         c.mnuMarquer.PerformClick()
         Check(Not Favoris.contains(2), "unmarked")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub AutocompleteListsAndDuplicateWarning()
@@ -179,7 +172,7 @@ Public Module ConsultationsTests
         Check(Shown.Any(Function(s) s.Contains("DUPONT Jean né(e) le 3/5/1980")), "duplicate warning: " & String.Join("|", Shown))
         Check(Db("select count(*) from PatientNew") = "3", "not created")
         c.btnAnnulerFiche.PerformClick()
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub DiagnosisLabelsAndPickerChoiceSaved()
@@ -193,7 +186,7 @@ Public Module ConsultationsTests
         c.btnDSM.PerformClick()
         Check(Dialogs.Count = 0, "DSM-5 picker opened (referentielDiagnostic)")
         Check(Db("select SubDiag from PatientNew where PatientID=1") = "5" And c.lblDiagnostic.Text.Contains(DSM.Desease("5")), "choice saved")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub CombosFilledAndRefilledByTheListEditors()
@@ -205,7 +198,7 @@ Public Module ConsultationsTests
         OnDialog(Of Manage_table_therapie)(Sub(f) Global.VelriNix.SQL.connex_Action("INSERT INTO therapie (label_therapie, honoraires) VALUES ('EMDR', 70)"))
         c.mnuApproches.PerformClick()
         Check(c.cbo_therapie.Items.Contains("EMDR"), "approaches refilled")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub DoorsOpenOnTheSelectedPatient()
@@ -256,6 +249,6 @@ Public Module ConsultationsTests
         ed.EnregistrerToolStripButton.PerformClick()
         Check(Db("select Anamnese from PatientNew where PatientID=1").Contains("revue"), "text handed back and saved")
         ed.Dispose()
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 End Module

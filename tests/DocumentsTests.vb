@@ -35,17 +35,6 @@ Public Module Documents
     End Sub
 
     ' Fichier > Fermer, declining the backup reminder.
-    Private Sub ClosePractice()
-        Dim noBackup As Func(Of Form, Boolean) = Function(f)
-                                                     If Not TypeOf f Is ManualBackup Then Return False
-                                                     f.DialogResult = DialogResult.Cancel
-                                                     Return True
-                                                 End Function
-        Dialogs.Add(noBackup)
-        Spine.MainWindow().mnuFermerCabinet.PerformClick()
-        Dialogs.Remove(noBackup)
-    End Sub
-
     <Fact> Public Sub WordDetectedAtStartShowsSpellCheck()
         Spine.MainWindow()
         Check(ClassVelriNix.isWordInstalled, "Word found through the stand-in")
@@ -63,7 +52,7 @@ Public Module Documents
         Check(doc.Contains("FACTURE N° 1") And doc.Contains("Cabinet Lune") And doc.Contains("SIREN : 123456789") And doc.Contains("5 rue Basse"), "identity and patient: " & doc)
         Check(doc.Contains("Total (3 séances)") And doc.Contains("non réglé") And doc.Contains("55 " & ClassVelriNix.devise), "sessions table: " & doc)
         Check(settings.GetValue_settings("NoFacture") = "1", "NoFacture stored")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub DepositSlipFromStatisticsExport()
@@ -83,7 +72,7 @@ Public Module Documents
         Check(doc.Contains("Montant total : 95 " & ClassVelriNix.devise), "total of the cheques: " & doc)
         Check(settings.GetValue_settings("reference_numero") = "1", "export done, next reference: " & String.Join("|", Shown))
         f.Close()
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub WizardInstallsInvoiceModel()
@@ -114,7 +103,7 @@ Public Module Documents
                 End Sub)
         Check(Shown.Count = 1 AndAlso Shown(0) = "Facturation: Il n'y a pas de factures à éditer pour ce patient sur la période sélectionnée.", "the code's message: " & String.Join("|", Shown))
         Check(Not Directory.Exists(Path.Combine(dossiers, "@Facturation")) And settings.GetValue_settings("NoFacture") = "", "no invoice, no number stored")
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub LastSessionsInvoiceStoresNumberAndProposesNext()
@@ -126,6 +115,6 @@ Public Module Documents
         Check(doc.Contains("Total (2 séances)") And doc.Contains("100 " & ClassVelriNix.devise), "the last two sessions only: " & doc)
         Invoice(cancel:=True)
         Check(settings.GetValue_settings("NoFacture") = "41" And Proposed = "42", "41 stored, 42 proposed: " & Proposed)
-        ClosePractice()
+        ClosePracticeFile()
     End Sub
 End Module

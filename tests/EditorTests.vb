@@ -34,19 +34,12 @@ Public Module Editor
     End Function
 
     ' Fichier > Vérouiller, with no backup asked (not this issue's job).
-    Private Sub CloseFile()
-        Dim backup = AppSettings.MakeManualBackup
-        AppSettings.MakeManualBackup = False
-        Spine.MainWindow().mnuFermerCabinet.PerformClick()
-        AppSettings.MakeManualBackup = backup
-    End Sub
-
     ' Closes the editor without saving, then the practice file.
     Private Sub CloseAll(ed As tit_editeur)
         Answers.Enqueue(DialogResult.No)
         ed.Close()
         Answers.Clear()
-        CloseFile()
+        ClosePracticeFile()
     End Sub
 
     ' Answers items 1..n with a value, some items with their own: (n, value, item, value, item, value...).
@@ -115,7 +108,7 @@ Public Module Editor
         Check(Not ed.Visible And Anamnese(c).Text.TrimEnd() = t.Text.TrimEnd(), "handed back: " & Anamnese(c).Text)
         Dim saved = Consultations.Lire("SELECT Anamnese FROM PatientNew WHERE PatientID=?", 1)
         Check(saved.StartsWith("{\rtf") And saved.Contains("suivi"), "saved in PatientNew: " & saved)
-        CloseFile()
+        ClosePracticeFile()
         c = OpenPatient("editeur", 1)
         Dim back = Anamnese(c)
         back.Select(0, 7)

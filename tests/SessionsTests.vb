@@ -20,7 +20,7 @@ Public Module SessionsTests
         Check(Shown.Contains("Information: " & "Vous avez déjà ouvert cet onglet.") And c.TabControl1.TabPages.Count = 3, "message 31, no second tab")
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New KeyEventArgs(Keys.Control Or Keys.W)})
         Check(c.TabControl1.TabPages.Count = 2 And c.OngletConsultation(1) Is Nothing, "Ctrl+W closed it")
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub NewSessionSavedNavigatedAndEdited()
@@ -46,7 +46,7 @@ Public Module SessionsTests
         o.btnSave.PerformClick()
         ClassVelriNix.IsPrntInstall = False
         Check(Db("select ProchSceance from ConsultationNew where PatientID=1 and DateConsult=#2024/1/5#") = "réglé" And Db("select count(*) from ConsultationNew") = "4", "edited in place")
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub NonNumericAmountIsRefusedAndColoured()
@@ -58,7 +58,7 @@ Public Module SessionsTests
         o.btnSave.PerformClick()
         ClassVelriNix.IsPrntInstall = False
         Check(o.txtTarif.BackColor = Color.Red And o.txtHono.BackColor = Color.White And Db("select count(*) from ConsultationNew") = "3", "refused, amount coloured")
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub RestrictedModeRefusesBackDatedAndEditedSessions()
@@ -73,7 +73,7 @@ Public Module SessionsTests
         o.btnSave.PerformClick()
         Check(Shown.Contains("Information: " & "Vous n'avez pas le droit de modifier vos notes de séances.") And Shown.Contains("Information: " & "Vous n'avez pas le droit de créer une séance antérieure à aujourd'hui."), "messages 88 and 87: " & String.Join("|", Shown))
         Check(Db("select count(*) from ConsultationNew") = "3" And Db("select count(*) from ConsultationNew where ProchSceance='modifié'") = "0", "nothing written")
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub BalanceAndUnpaidSummary()
@@ -81,7 +81,7 @@ Public Module SessionsTests
         Dim o = DupontTab(c)
         Dim d = " " & ClassVelriNix.devise
         Check(o.lblSolde.Text = langue.label(183) & "100" & d & langue.label(185) & "40" & langue.label(187) & vbCrLf & langue.label(73) & " : 2" & langue.label(189) & langue.label(190) & "80" & d & "   |   Solde : -80" & d, "summary: " & o.lblSolde.Text)
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub HonorairesShowsFeesAndBalance()
@@ -92,7 +92,7 @@ Public Module SessionsTests
         Check(h.DGV_honoraires.Rows.Count = 3 And h.DGV_honoraires.Rows(0).Cells(6).Value = "OUI" And h.DGV_honoraires.Rows(1).Cells(5).Value = -20, "fee history")
         Check(h.StatusLbl.Text = "| 3 consultations." And h.ToolStripStatusLabel_balance.Text = "Le patient vous doit -80" & ClassVelriNix.devise, "balance: " & h.ToolStripStatusLabel_balance.Text)
         h.Close()
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub HonorairesCorrectionMenuOnlyForAdvancedUser()
@@ -108,7 +108,7 @@ Public Module SessionsTests
         h = Application.OpenForms.OfType(Of honoraires).Single()
         Check(h.DGV_honoraires.ContextMenuStrip Is h.ContextMenuStrip1, "correction menu for the advanced user")
         h.Close()
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub AbsencesListsMissedSessions()
@@ -118,7 +118,7 @@ Public Module SessionsTests
         Dim a = Application.OpenForms.OfType(Of absences).Single()
         Check(a.Text = "Absences de DUPONT Jean" And a.DGV_absences.Rows.Count = 1 AndAlso a.DGV_absences.Rows(0).Cells(7).Value = "malade" And a.DGV_absences.Rows(0).Cells(6).Value = "OUI", "missed session listed")
         a.Close()
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     <Fact> Public Sub PrintBoxPrintsTheSessionNote()
@@ -150,7 +150,7 @@ Public Module SessionsTests
         Check(text.Contains("diachronique : " & vbLf & "Motivation") And text.Contains("deuxième séance") And Not text.Contains("première séance"), "diachronic part and the last sessions: " & text)
         Check(pages >= 1 And Dialogs.Count = 0 And box.IsDisposed, "pages drawn, PrintBox closed")
         Check(settings.GetValue_settings("impression_NombreSeance") = "2" And settings.GetValue_settings("impression_diachronie") = "True", "print defaults saved")
-        ConsultationsTests.ClosePractice()
+        ClosePracticeFile()
     End Sub
 
     ' Runs the stand-in's PrintDocument page by page into a bitmap, as a print preview does; the pages are

@@ -78,6 +78,18 @@ Public Module PracticeFiles
                     End Function)
     End Sub
 
+    ' Fichier > Vérouiller, declining the backup reminder that closing may show.
+    Public Sub ClosePracticeFile()
+        Dim decline As Func(Of Form, Boolean) = Function(f)
+                                                    If Not TypeOf f Is ManualBackup Then Return False
+                                                    f.DialogResult = DialogResult.Cancel
+                                                    Return True
+                                                End Function
+        Dialogs.Add(decline)
+        Spine.MainWindow().mnuFermerCabinet.PerformClick()
+        Dialogs.Remove(decline)
+    End Sub
+
     ' Fichier > Ouvrir on the stored path, with this password.
     Public Sub OpenWith(vcb As String, password As String)
         AppSettings.CheminAcces = enigma.Encoding(vcb)

@@ -37,17 +37,6 @@ Public Module Vendor
     End Function
 
     ' Fichier > Vérouiller, passing on the backup reminder if it is due.
-    Private Sub CloseFile()
-        Dim skip As Func(Of Form, Boolean) = Function(f)
-                                                 If Not TypeOf f Is ManualBackup Then Return False
-                                                 f.DialogResult = DialogResult.Cancel
-                                                 Return True
-                                             End Function
-        Dialogs.Add(skip)
-        Spine.MainWindow().mnuFermerCabinet.PerformClick()
-        Dialogs.Remove(skip)
-    End Sub
-
     ' "?" > Demander une assistance, a description, Envoyer.
     Private Function SendSupportMail(Optional backup As Boolean = False) As MailSupport
         Spine.MainWindow().EnvoyerLeJournalDerreurToolStripMenuItem.PerformClick()
@@ -137,7 +126,7 @@ Public Module Vendor
             Check(Pump(Function() Shown.Any(Function(t) t.StartsWith("Message envoyé au support"))), "sent message: " & String.Join(" | ", Shown))
         Finally
             AppSettings.emailclient = ""
-            CloseFile()
+            ClosePracticeFile()
         End Try
     End Sub
 
@@ -169,7 +158,7 @@ Public Module Vendor
             Check(Not mails(1).Contains("_sytem.vc0"), "no backup with the second mail")
         Finally
             AppSettings.emailclient = ""
-            CloseFile()
+            ClosePracticeFile()
         End Try
     End Sub
 
@@ -188,7 +177,7 @@ Public Module Vendor
             p.Close()
         Finally
             ClassVelriNix.IsPrntInstall = False : ClassVelriNix.AccesQuestionnaires = False : ClassVelriNix.ftp_file = ""
-            CloseFile()
+            ClosePracticeFile()
         End Try
     End Sub
 

@@ -191,7 +191,7 @@ Public Class frmMain
         ' Maintenance_log runs before the first log line of the session.
         Maintenance_log()
         log("")
-        log("======= Nouvelle session VelriNix [ClassVelriNix.Version " & ClassVelriNix.Version & "] =======")
+        log("======= Nouvelle session VelriNix [Version " & ClassVelriNix.Version & "] =======")
 
         'sauvegarde
         Backup_label.Text = "Connexion au serveur veuillez patienter......"
@@ -653,7 +653,7 @@ Public Class frmMain
 
     Private Sub frmMain_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing banner matching the one written in Load.
-        log("======= Fin de la session VelriNix [ClassVelriNix.Version " & ClassVelriNix.Version & "] =======")
+        log("======= Fin de la session VelriNix [Version " & ClassVelriNix.Version & "] =======")
     End Sub
 
 

@@ -15,6 +15,8 @@ Public Module Runner
         Dim passed = 0, failed = 0
         Console.SetOut(New StreamWriter(Console.OpenStandardOutput()) With {.AutoFlush = True})
         Work = Path.Combine(Path.GetTempPath(), "velrinix-tests-" & Process.GetCurrentProcess().Id)
+        ' A process id comes back on a later run: start from an empty folder.
+        If Directory.Exists(Work) Then Directory.Delete(Work, True)
         Directory.CreateDirectory(Work)
         StartServer()
         ' A test that hangs (a dialog nobody answers) ends the run with a failure instead of blocking it.

@@ -222,6 +222,7 @@ Partial Public Class Consultations
             txtTarif.Text = ""
             txtCheque.Text = ""
             chkAbsent.Checked = False
+            txtRem.Text = ""
             txtInfoPaie.Text = ""
             cboPaie.SelectedIndex = -1
             Dim idx As String = Lire("SELECT therapie FROM PatientNew WHERE PatientID=?", PatientID)
@@ -329,6 +330,8 @@ Partial Public Class Consultations
             ElseIf Not Confirmer() Then
                 Exit Sub
             End If
+            ' Mono throws when the selected last tab is removed: select another one first.
+            If frm.TabControl1.SelectedTab Is Me Then frm.TabControl1.SelectedIndex = 0
             frm.TabControl1.TabPages.Remove(Me)
             Dispose()
         End Sub

@@ -49,7 +49,6 @@ Partial Class Consultations
         Me.ddOutils = New System.Windows.Forms.ToolStripDropDownButton()
         Me.mnuFileActive = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuMigration = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuSauvegarde = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuNettoyer = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSynchroOutlook = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSupprOutlook = New System.Windows.Forms.ToolStripMenuItem()
@@ -275,7 +274,7 @@ Partial Class Consultations
         '
         'ddOutils
         '
-        Me.ddOutils.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileActive, Me.mnuMigration, Me.mnuSauvegarde, Me.mnuNettoyer, Me.mnuSynchroOutlook, Me.mnuSupprOutlook})
+        Me.ddOutils.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileActive, Me.mnuMigration, Me.mnuNettoyer, Me.mnuSynchroOutlook, Me.mnuSupprOutlook})
         Me.ddOutils.Image = Global.VelriNix.My.Resources.Resources.tools
         Me.ddOutils.Name = "ddOutils"
         Me.ddOutils.Text = "Outils"
@@ -289,12 +288,6 @@ Partial Class Consultations
         '
         Me.mnuMigration.Name = "mnuMigration"
         Me.mnuMigration.Text = "Migration des diagnostics DSM IV vers DSM 5"
-        '
-        'mnuSauvegarde
-        '
-        Me.mnuSauvegarde.Image = Global.VelriNix.My.Resources.Resources.backup
-        Me.mnuSauvegarde.Name = "mnuSauvegarde"
-        Me.mnuSauvegarde.Text = "Sauvegarde"
         '
         'mnuNettoyer
         '
@@ -990,7 +983,6 @@ Partial Class Consultations
     Friend WithEvents ddOutils As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents mnuFileActive As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuMigration As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuSauvegarde As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuNettoyer As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSynchroOutlook As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSupprOutlook As System.Windows.Forms.ToolStripMenuItem

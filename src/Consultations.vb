@@ -336,6 +336,12 @@ Public Class Consultations
                 langue.message(113, MsgBoxStyle.Information)
             End If
         End If
+        ' Over max_fileactive active patients on opening: FA_manuel from 200 ("plusieurs centaines"), else FA_agenda with a remote calendar, else FA_30jours.
+        Dim maxFA As Integer = ClassVelriNix.CastInteger(settings.GetValue_settings("max_fileactive"))
+        If filtre = 0 And mot = "" And Not bCharge And dt.Rows.Count > If(maxFA = 0, 70, maxFA) Then
+            explications.sujet(If(dt.Rows.Count >= 200, "FA_manuel", If(My.Settings.SyncOutlook Or My.Settings.SyncDokiliko Or My.Settings.SyncGCal, "FA_agenda", "FA_30jours")))
+            explications.Show()
+        End If
         SelectionnerLigne(IdCourant())
     End Sub
 
@@ -850,10 +856,6 @@ Public Class Consultations
             f.ShowDialog()
         End Using
         RafraichirFiche()
-    End Sub
-
-    Private Sub mnuSauvegarde_Click(sender As Object, e As EventArgs) Handles mnuSauvegarde.Click
-        fichier.DoManualBackup()
     End Sub
 
     Private Sub mnuNettoyer_Click(sender As Object, e As EventArgs) Handles mnuNettoyer.Click

@@ -364,6 +364,7 @@ Public Class Started
             MsgBox("Vous devez remplir les informations concernant le cabinet pour pouvoir établir des factures valides", vbExclamation + vbOKOnly, "Assistance")
 
         Else
+            settings.SetCabinet(txtcabinet_nom.Text, txtcabinet_titre.Text, txtcabinet_adresse.Text, txtcabinet_tel.Text, txtcabinet_email.Text, txtcabinet_adeli.Text, txtcabinet_siren.Text, txtcabinet_site.Text)
             settings.CopyExistingModels("facture")
             Label_panel.Text = "5"
 

@@ -367,11 +367,14 @@ Partial Public Class ensemble
         Dim solde As String
         Dim ccpt As String = clauseWhereForBalance()
         Dim dts As DataSet = List_PatientID()
+        ' The grid binds a table, so that the export (TSB_ExportXLS) finds it in DataSource.
+        Dim table As New DataTable
+        table.Columns.Add("Nom Prénom")
+        table.Columns.Add("Solde (sur la période sélectionnée)")
+        table.Columns.Add("Nombre total de consultations")
 
         With Dataensemble
-            .Columns.Add("1", "Nom Prénom")
-            .Columns.Add("2", "Solde (sur la période sélectionnée)")
-            .Columns.Add("3", "Nombre total de consultations")
+            .DataSource = table
 
             .AutoResizeColumns()
 
@@ -402,7 +405,7 @@ Partial Public Class ensemble
             solde = SQL.balance(idpatient, ccpt).ToString
             nombredeseances = SQL.read("select count(*) from consultationnew where patientid=" & idpatient.ToString)
 
-            Dataensemble.Rows.Add(nom, solde, nombredeseances)
+            table.Rows.Add(nom, solde, nombredeseances)
 
         Next
 
@@ -579,19 +582,20 @@ Partial Public Class ensemble
         Dim i As Integer
         Dim item As String = yearbest & "(meilleur)"
         Chart1.Series.Add(item)
-        For i = 0 To dtsbest.Tables(0).Rows.Count - 1
-            Chart1.Series(item).Points.Add(dtsbest.Tables(0).Rows(i)(1))
+        ' Twelve points, each on its own month (a month without sessions counts 0).
+        For i = 0 To 11
+            Chart1.Series(item).Points.AddXY(mois(i), _getItem(dtsbest, i + 1))
         Next
         item = Year(Date.Now).ToString
         Chart1.Series.Add(item)
         Chart1.Series(item).IsValueShownAsLabel = True '' inscrit la valeur
-        For i = 0 To dtsactual.Tables(0).Rows.Count - 1
-            Chart1.Series(item).Points.Add(dtsactual.Tables(0).Rows(i)(1))
+        For i = 0 To 11
+            Chart1.Series(item).Points.AddXY(mois(i), _getItem(dtsactual, i + 1))
         Next
         item = yearworse & "(pire)"
         Chart1.Series.Add(item)
-        For i = 0 To dtsworse.Tables(0).Rows.Count - 1
-            Chart1.Series(item).Points.AddXY(mois(i), dtsworse.Tables(0).Rows(i)(1))
+        For i = 0 To 11
+            Chart1.Series(item).Points.AddXY(mois(i), _getItem(dtsworse, i + 1))
         Next
     End Sub
 End Class

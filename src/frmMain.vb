@@ -701,7 +701,7 @@ Public Class frmMain
         Help.ShowHelp(Me, My.Settings.helpfile, HelpNavigator.KeywordIndex, "Accueil")
     End Sub
 
-    Private Sub AssistanceTechniqueToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AssistanceTechniqueToolStripMenuItem.Click
+    Private Sub AssistanceTechniqueToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Try
             Process.Start(sitetech)
@@ -912,10 +912,14 @@ Public Class frmMain
     Private Sub Backup_label_Click(sender As System.Object, e As System.EventArgs) Handles Backup_label.Click
         ' ouvre le dossier de la dernière sauvegarde
         Dim path As String = My.Settings.LastFolderBackup
-        ' The folder of the last backup: "D:\Sauv\jeu.zip" gives "D:\Sauv".
-        path = IO.Path.GetDirectoryName(path)
+        ' The folder of the last backup: "D:\Sauv\jeu.zip" gives "D:\Sauv"; no backup yet opens nothing.
+        If path <> "" Then path = IO.Path.GetDirectoryName(path)
         If My.Computer.FileSystem.DirectoryExists(path) Then
-            Process.Start(path)
+            Try
+                Process.Start(path)
+            Catch ex As Exception
+                Exit Sub
+            End Try
         End If
 
     End Sub
@@ -934,7 +938,10 @@ Public Class frmMain
         If My.Computer.FileSystem.DirectoryExists(RepertoireDossier) Then
 
             ' Ouverture du Répertoire
-            Process.Start(RepertoireDossier)
+            Try
+                Process.Start(RepertoireDossier)
+            Catch ex As Exception
+            End Try
 
             ' Mise à jour DU noeud Répertoire Dossiers.
             ' Avec l'icone approprié.

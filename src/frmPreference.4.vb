@@ -359,14 +359,7 @@ Partial Public Class frmPreference
 
     'Enregistrement des informations de facturation 
     Private Sub btn_saveinformations_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_saveinformations.Click
-        settings.SetValue_settings("nom_cabinet", txtcabinet_nom.Text, "Nom du cabinet")
-        settings.SetValue_settings("titre_cabinet", txtcabinet_titre.Text, "Titre")
-        settings.SetValue_settings("adresse_cabinet", txtcabinet_adresse.Text, "Adresse cabinet")
-        settings.SetValue_settings("tel_cabinet", txtcabinet_tel.Text, "Téléphone")
-        settings.SetValue_settings("email_cabinet", txtcabinet_email.Text, "Email")
-        settings.SetValue_settings("adeli", txtcabinet_adeli.Text, "Numéro ADELI")
-        settings.SetValue_settings("siren", txtcabinet_siren.Text, "SIREN")
-        settings.SetValue_settings("site_cabinet", txtcabinet_site.Text, "Site Internet")
+        settings.SetCabinet(txtcabinet_nom.Text, txtcabinet_titre.Text, txtcabinet_adresse.Text, txtcabinet_tel.Text, txtcabinet_email.Text, txtcabinet_adeli.Text, txtcabinet_siren.Text, txtcabinet_site.Text)
         MsgBox("Vos informations de facturation ont été enregistrées.", MsgBoxStyle.Information, "Mise à jour de vos paramètres")
     End Sub
 

@@ -388,6 +388,18 @@ Public Class settings
 
     End Function
 
+    ''' <summary>The practice identity that invoices print: Options' Cabinet tab and the wizard's billing step.</summary>
+    Public Shared Sub SetCabinet(nom As String, titre As String, adresse As String, tel As String, email As String, adeli As String, siren As String, site As String)
+        SetValue_settings("nom_cabinet", nom, "Nom du cabinet")
+        SetValue_settings("titre_cabinet", titre, "Titre")
+        SetValue_settings("adresse_cabinet", adresse, "Adresse cabinet")
+        SetValue_settings("tel_cabinet", tel, "Téléphone")
+        SetValue_settings("email_cabinet", email, "Email")
+        SetValue_settings("adeli", adeli, "Numéro ADELI")
+        SetValue_settings("siren", siren, "SIREN")
+        SetValue_settings("site_cabinet", site, "Site Internet")
+    End Sub
+
     Public Shared Function DelValue(ByVal var As String) As Boolean
 
         Dim requete As String = "DELETE FROM settings WHERE nom_variable='" + Replace(var, "'", "''") + "'"

@@ -141,15 +141,19 @@ Public Module Backups
 
     <Fact> Public Sub HelpMenuAndStatusLinks()
         Dim f = Spine.MainWindow()
+        Dim support = Browser(ClassVelriNix.sitetech), videos = Browser(ClassVelriNix.chaineYouTube)
         Shown.Clear()
         f.AssistanceTechniqueToolStripMenuItem.PerformClick()
-        Check(Shown.Any(Function(s) s.Contains("enregistrer votre logiciel")), "FAQ needs a licence: " & String.Join("|", Shown))
-        Shown.Clear()
+        Check(Shown.Any(Function(s) s.Contains("enregistrer votre logiciel")) And Not Pump(Function() File.Exists(support), 2), "FAQ alone, behind the licence: " & String.Join("|", Shown))
         f.VidéosDeFormationsToolStripMenuItem.PerformClick()
-        Check(Shown.Count = 0 Or Shown.Any(Function(s) s.Contains("navigateur")), "videos handed to the browser")
-        AppSettings.LastFolderBackup = Path.Combine(Work, "nulle-part", "x.zip")
+        Check(Pump(Function() File.Exists(videos)), "videos handed to the browser")
+        ' The backup label with no backup yet, then with a folder that Mono cannot open: the program goes on.
+        Dim last = AppSettings.LastFolderBackup
+        AppSettings.LastFolderBackup = ""
         f.Backup_label.PerformClick()
-        Check(Shown.All(Function(s) s.Contains("navigateur")), "no folder, nothing opened")
+        AppSettings.LastFolderBackup = Path.Combine(Work, "x.zip")
+        f.Backup_label.PerformClick()
+        AppSettings.LastFolderBackup = last
     End Sub
 
     <Fact> Public Sub FileAssociationInRegistry()

@@ -55,7 +55,7 @@ Public Module Clinical
         Dim c = Practice("dsm4", "DSM4", "NS", "NS", "NS")
         Through(Of frmDSM4)(c.btnDSM,
             Sub(f)
-                Check(f.TreeView.Nodes.Count = 2 AndAlso f.TreeView.Nodes(0).Text = "Axe 1 : Troubles cliniques", "decoded tree")
+                Check(f.TreeView.Nodes.Count = 4 AndAlso f.TreeView.Nodes(0).Text = "Axe 1 : Troubles cliniques", "decoded tree")
                 Check(f.lblDiag1.Text = "", "no placeholder diagnosis in the empty first slot")
                 Pick(f.TreeView, "1_01_01") : f.btnAjouter.PerformClick()
                 Pick(f.TreeView, "1_02_02") : f.btnAjouter.PerformClick()
@@ -74,29 +74,26 @@ Public Module Clinical
     End Sub
 
     <Fact> Public Sub DsmVPickerFindsModifiesSavesAndSearchesTheWeb()
-        Dim c = Practice("dsm5", "DSM5", "254", "NS", "NS")
-        ' Mono runs an address handed to Process.Start as a file path: a script there stands for the browser.
-        Dim url = "https://www.google.com/search?hl=fr&as_epq=Trouble+panique+sans+agoraphobie&as_qdr=all&as_sitesearch=fr.wikipedia.org&as_occt=any&safe=images"
-        Dim browser = Path.Combine(Environment.CurrentDirectory, url.Replace("//", "/")), opened = Path.Combine(Work, "browser.ok")
-        Directory.CreateDirectory(Path.GetDirectoryName(browser))
-        File.WriteAllText(browser, "#!/bin/sh" & vbLf & "touch '" & opened & "'" & vbLf)
-        Process.Start("chmod", "+x """ & browser & """").WaitForExit()
+        Dim c = Practice("dsm5", "DSM5", "50", "NS", "NS")
+        Dim url = "https://www.google.com/search?hl=fr&as_epq=Trouble+panique&as_qdr=all&as_sitesearch=fr.wikipedia.org&as_occt=any&safe=images"
+        Dim opened = Browser(url)
         Through(Of DSM5_dev)(c.btnDSM,
             Sub(f)
-                Check(f.lblDiag1.Text = "Trouble panique sans agoraphobie", "slot 1 read from data.vca")
+                Check(f.lblDiag1.Text = "Trouble panique", "slot 1 read from data.vca")
                 f.ToolStripButton_Diag1.PerformClick()
-                Check(f.TreeView.SelectedNode.Name = "1_01_01" And f.TxtNotes.Text = "Attaques de panique récurrentes et inattendues.", "found in the tree with its notes")
+                Check(f.TreeView.SelectedNode.Name = "3_01_01" And f.TxtNotes.Text = "Attaques de panique récurrentes et inattendues.", "found in the tree with its notes")
                 f.ToolStripLabel1.PerformClick()
                 Check(Pump(Function() File.Exists(opened)), "web search address " & url)
-                Pick(f.TreeView, "1_01_03")
+                Pick(f.TreeView, "3_02_01")
                 Answers.Enqueue(DialogResult.Yes)
                 f.btnModifier.PerformClick()
-                Check(f.lblCle1.Text = "262", "slot 1 replaced")
+                Check(f.lblCle1.Text = "41", "slot 1 replaced")
                 f.ToolStripButton4.PerformClick()
-                Check(Column("MainDiag") = "262", "saved by the toolbar button")
+                Check(Column("MainDiag") = "41", "saved by the toolbar button")
                 Shown.Clear()
             End Sub)
         Check(Not Shown.Any(Function(s) s.Contains("reporter")), "closing does not ask again after saving")
+        Check(c.lblDiagnostic.Text.Contains("Trouble dépressif caractérisé"), "DSM-5 label on the card: " & c.lblDiagnostic.Text)
         ClosePracticeFile()
     End Sub
 

@@ -57,6 +57,21 @@ Public Module ConsultationsTests
         ClosePracticeFile()
     End Sub
 
+    <Fact> Public Sub ActivePatientsHelpPastMaxFileActive()
+        ' Over max_fileactive on opening: the 30-day help, the remote calendar's help, and from 200 patients the manual one.
+        Dim outlook = AppSettings.SyncOutlook
+        For Each t In {(2, False, "Dans votre cas"), (2, True, "agenda en ligne"), (200, False, "plusieurs centaines")}
+            AppSettings.SyncOutlook = t.Item2
+            OpenWith(MakeVcb($"fileactive{t.Item1}{t.Item2}", "secret77", "INSERT INTO settings VALUES ('max_fileactive','1','');INSERT INTO PatientNew (Nom, Actif) VALUES " &
+                             String.Join(",", Enumerable.Range(1, t.Item1).Select(Function(i) $"('P{i}',true)"))), "secret77")
+            Dim help = Application.OpenForms.OfType(Of explications)().FirstOrDefault()
+            Check(help IsNot Nothing AndAlso help.Visible And help.RT_explication.Text.Contains(t.Item3), t.Item3)
+            help.Close()
+            ClosePracticeFile()
+        Next
+        AppSettings.SyncOutlook = outlook
+    End Sub
+
     <Fact> Public Sub AdvancedSearchFiltersTheListAndKeepsItsRules()
         Dim c = OpenPractice("recherche")
         c.btnRecherche.PerformClick()
@@ -179,13 +194,15 @@ Public Module ConsultationsTests
         Dim c = OpenPractice("diagnostic")
         c.ChangePatientCourant(1)
         Check(c.lblMainDiag.Text = "21" And DSM.Desease("21") <> "Non spécifié" And c.lblDiagnostic.Text.Contains(DSM.Desease("21")), "DSM label: " & c.lblDiagnostic.Text)
+        ' A choice picked in the DSM-5 picker (the file is DSM5) is saved with its DSM-5 label on the card.
         OnDialog(Of DSM5_dev)(Sub(f)
-                                 c.lblSubDiag.Text = "5"    ' the picker's choice, written back as DSM5_dev does
-                                 c.Affichediag(True)
+                                 f.TreeView.SelectedNode = f.TreeView.Nodes.Find("3_01_02", True)(0)
+                                 f.btnAjouter.PerformClick()
+                                 f.ToolStripButton4.PerformClick()
                              End Sub)
         c.btnDSM.PerformClick()
         Check(Dialogs.Count = 0, "DSM-5 picker opened (referentielDiagnostic)")
-        Check(Db("select SubDiag from PatientNew where PatientID=1") = "5" And c.lblDiagnostic.Text.Contains(DSM.Desease("5")), "choice saved")
+        Check(Db("select SubDiag from PatientNew where PatientID=1") = "52" And c.lblDiagnostic.Text.Contains("Anxiété généralisée"), "choice saved: " & c.lblDiagnostic.Text)
         ClosePracticeFile()
     End Sub
 
@@ -221,9 +238,9 @@ Public Module ConsultationsTests
         Next
         Check(seen.Count = modal.Count, "modal doors: " & String.Join(",", seen))
         Check(PrintBox.PatientID = 1, "print door hands the patient")
-        Shown.Clear()
-        c.mnuSauvegarde.PerformClick()
-        Check(Shown.Contains("Information: Le fichier de données est introuvable. la sauvegarde a été annulée"), "manual backup needs x.vcb, absent while the file is open (message 105)")
+        ' The status bar's file label hands the file's folder over; Mono cannot open it, and the program goes on.
+        Directory.CreateDirectory(Path.Combine(Work, "portes_dossiers"))
+        Spine.MainWindow().Message456.PerformClick()
         ' Doors to windows that stay open beside the working window.
         c.mnuHonoraires.PerformClick()
         c.mnuAbsences.PerformClick()

@@ -190,9 +190,11 @@ Public Module Editor
 
     <Fact> Public Sub SpellCheckGivesTextBack()
         Dim ed = Edit(Anamnese(OpenPatient("orthographe", 1)))
+        Dim t = ed.titRichTxtCtrl, before = t.Text
         Check(ed.ToolStripButton1.Available, "spell-check offered (Word stand-in)")
         ed.ToolStripButton1.PerformClick()
-        Check(ed.titRichTxtCtrl.Text.TrimEnd() = "Premier entretien : plainte anxieuse", "text back: " & ed.titRichTxtCtrl.Text)
+        ' Through Word the text comes back whole, Word's own last paragraph mark left out.
+        Check(t.Text = before, "text back: [" & t.Text & "] from [" & before & "]")
         CloseAll(ed)
     End Sub
 

@@ -18,6 +18,7 @@ Public Module SessionsTests
         Shown.Clear()
         c.CreerOngletConsult("ID = 1", 1, True, True)      ' as the statistics screen opens it
         Check(Shown.Contains("Information: " & "Vous avez déjà ouvert cet onglet.") And c.TabControl1.TabPages.Count = 3, "message 31, no second tab")
+        o.txtTarif.Focus()                                 ' the caret in the selected, last tab
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New KeyEventArgs(Keys.Control Or Keys.W)})
         Check(c.TabControl1.TabPages.Count = 2 And c.OngletConsultation(1) Is Nothing, "Ctrl+W closed it")
         ClosePracticeFile()
@@ -28,7 +29,7 @@ Public Module SessionsTests
         Dim o = DupontTab(c)
         ClassVelriNix.IsPrntInstall = True                 ' tests begin behind the licence check
         o.btnNouv.PerformClick()
-        Check(o.dtpDate.Value.Date = Date.Today And o.cboType.Text = "TCC" And o.txtHono.Text = "60" And Not o.txtRem.Enabled, "blank session with the patient's approach and fee")
+        Check(o.dtpDate.Value.Date = Date.Today And o.cboType.Text = "TCC" And o.txtHono.Text = "60" And Not o.txtRem.Enabled And o.txtRem.Text = "", "blank session with the patient's approach and fee")
         o.rtbNotes.Text = "Séance du jour" : o.txtTarif.Text = "50" : o.cboPaie.Text = "Chèque" : o.txtCheque.Text = "7654321"
         ConsultationsTests.OnDialog(Of AutocompleteSource)(Sub(f)
                                                              f.ListBoxCollection.Items.Add("retard")

@@ -127,6 +127,7 @@ Public Module PracticeFileLife
         Check(File.Exists(vcb) And Not File.Exists(Path.ChangeExtension(vcb, ".mdb")), "only x.vcb is left")
         OpenWith(vcb, "motdepasse1")
         Check(Global.VelriNix.settings.GetValue_settings("dgv_age") = "True" And Global.VelriNix.settings.GetValue_settings("v8_devise") = "€", "options in the settings table")
+        Check(Global.VelriNix.settings.GetValue_settings("nom_cabinet") = "Cabinet Test" And Global.VelriNix.settings.GetValue_settings("siren") = "123456789", "practice identity stored for Options and invoices")
         f.mnuFermerCabinet.PerformClick()
     End Sub
 

@@ -25,13 +25,24 @@ Public Module StandIns
         s.urlClicRDV = WebBase & "api/v1"
         s.smtpHost = "127.0.0.1"
         s.smtpPort = smtp
-        Net.ServicePointManager.ServerCertificateValidationCallback = Function(a, b, c, d) True
+        ' The SMTP stand-in's certificate is trusted as the README says, once for this user.
+        Process.Start(New ProcessStartInfo("cert-sync", $"--quiet --user ""{Path.ChangeExtension(exe, ".crt")}""") With {.UseShellExecute = False}).WaitForExit()
         Net.ServicePointManager.DefaultConnectionLimit = 64 ' as the program's App.config sets it
     End Sub
 
     Public Sub StopServer()
         If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
     End Sub
+
+    ' Mono runs an address handed to Process.Start as a file path: a script there stands for the browser.
+    ' Gives the file that the script makes when the address is opened.
+    Public Function Browser(url As String) As String
+        Dim script = Path.Combine(Environment.CurrentDirectory, url.Replace("//", "/")), opened = script & ".opened"
+        Directory.CreateDirectory(Path.GetDirectoryName(script))
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "touch '" & opened & "'" & vbLf)
+        Process.Start("chmod", "+x """ & script & """").WaitForExit()
+        Return opened
+    End Function
 
     Private Function FreePort() As Integer
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)

@@ -18,7 +18,7 @@
 '   scoring.php?user=login                     results.xml of the login (404 if no scores)
 '   doctors/appointments?doctorId&practiceId&begin&end   Dokiliko JSON (headers login/password in Base64)
 '   groups/<groupid>/vevents?calendar_id&start&end&apikey  ClicRDV XML (Authorization: Basic user:pwd)
-' SMTP: EHLO, STARTTLS (self-signed certificate made at start; the client must trust it), AUTH LOGIN/PLAIN
+' SMTP: EHLO, STARTTLS (self-signed certificate, see MakeCertificate; the client must trust it), AUTH LOGIN/PLAIN
 ' (any password), MAIL, RCPT, DATA: each mail is written to <mailOutDir>/<time>-<n>.eml.
 '
 ' Data files in <dataDir> (UTF-8; one record a line; fields split by "|"; empty lines and "#" lines skipped):
@@ -277,20 +277,28 @@ Module Server
 
     ' ---------------------------------------------------------------- SMTP
 
+    ' The certificate is made on the first start and kept beside the server (VelriNixServer.pfx), with its public
+    ' part in VelriNixServer.crt (PEM), so that it is trusted once: cert-sync --user VelriNixServer.crt
     Function MakeCertificate() As X509Certificate2
+        Dim pfx As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelriNixServer.pfx")
+        If File.Exists(pfx) Then Return New X509Certificate2(pfx, "stand-in")
         Dim rsa As New RSACryptoServiceProvider(2048)
         Dim b As New Mono.Security.X509.X509CertificateBuilder(3)
         b.SerialNumber = BitConverter.GetBytes(Date.UtcNow.Ticks)
         b.IssuerName = "CN=127.0.0.1"
         b.SubjectName = "CN=127.0.0.1"
         b.NotBefore = Date.UtcNow.AddDays(-1)
-        b.NotAfter = Date.UtcNow.AddYears(1)
+        b.NotAfter = Date.UtcNow.AddYears(10)
         b.SubjectPublicKey = rsa
         Dim p12 As New Mono.Security.X509.PKCS12()
         p12.Password = "stand-in"
         p12.AddCertificate(New Mono.Security.X509.X509Certificate(b.Sign(rsa)))
         p12.AddPkcs8ShroudedKeyBag(rsa)
-        Return New X509Certificate2(p12.GetBytes(), "stand-in")
+        Dim c As New X509Certificate2(p12.GetBytes(), "stand-in")
+        File.WriteAllText(Path.ChangeExtension(pfx, ".crt"), "-----BEGIN CERTIFICATE-----" & vbLf &
+            Convert.ToBase64String(c.RawData, Base64FormattingOptions.InsertLineBreaks) & vbLf & "-----END CERTIFICATE-----" & vbLf)
+        File.WriteAllBytes(pfx, p12.GetBytes())
+        Return c
     End Function
 
     Sub SmtpSession(client As TcpClient)

@@ -337,10 +337,12 @@ Public Class Consultations
             End If
         End If
         ' Over max_fileactive active patients on opening: FA_manuel from 200 ("plusieurs centaines"), else FA_agenda with a remote calendar, else FA_30jours.
-        Dim maxFA As Integer = ClassVelriNix.CastInteger(settings.GetValue_settings("max_fileactive"))
-        If filtre = 0 And mot = "" And Not bCharge And dt.Rows.Count > If(maxFA = 0, 70, maxFA) Then
-            explications.sujet(If(dt.Rows.Count >= 200, "FA_manuel", If(My.Settings.SyncOutlook Or My.Settings.SyncDokiliko Or My.Settings.SyncGCal, "FA_agenda", "FA_30jours")))
-            explications.Show()
+        If filtre = 0 And mot = "" And Not bCharge Then
+            Dim maxFA As Integer = ClassVelriNix.CastInteger(settings.GetValue_settings("max_fileactive"))
+            If dt.Rows.Count > If(maxFA = 0, 70, maxFA) Then
+                explications.sujet(If(dt.Rows.Count >= 200, "FA_manuel", If(My.Settings.SyncOutlook Or My.Settings.SyncDokiliko Or My.Settings.SyncGCal, "FA_agenda", "FA_30jours")))
+                explications.Show()
+            End If
         End If
         SelectionnerLigne(IdCourant())
     End Sub

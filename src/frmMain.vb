@@ -918,7 +918,6 @@ Public Class frmMain
             Try
                 Process.Start(path)
             Catch ex As Exception
-                Exit Sub
             End Try
         End If
 

@@ -294,10 +294,11 @@ Module Server
         p12.Password = "stand-in"
         p12.AddCertificate(New Mono.Security.X509.X509Certificate(b.Sign(rsa)))
         p12.AddPkcs8ShroudedKeyBag(rsa)
-        Dim c As New X509Certificate2(p12.GetBytes(), "stand-in")
+        Dim bytes As Byte() = p12.GetBytes()
+        Dim c As New X509Certificate2(bytes, "stand-in")
         File.WriteAllText(Path.ChangeExtension(pfx, ".crt"), "-----BEGIN CERTIFICATE-----" & vbLf &
             Convert.ToBase64String(c.RawData, Base64FormattingOptions.InsertLineBreaks) & vbLf & "-----END CERTIFICATE-----" & vbLf)
-        File.WriteAllBytes(pfx, p12.GetBytes())
+        File.WriteAllBytes(pfx, bytes)
         Return c
     End Function
 

@@ -258,6 +258,7 @@ Partial Public Class ensemble
         SplitContainer1.Visible = False
         req = "SELECT Nom, Prenom, DatePremConsult, DateNaiss, TelFixe, TelPort, eMail, Adresse1, Adresse2, CodePost, Ville, Actif FROM PatientNew WHERE 1 "
         bilanCA = False
+        LivreDeCompte = False
         Dim dts As DataSet
         Btn_Tableau.Checked = True
         Btn_Graph.Checked = False

@@ -357,6 +357,7 @@ Partial Public Class ensemble
     Private Sub solde_patient_sub()
 
         Dataensemble.DataSource = Nothing
+        LivreDeCompte = False
         Dataensemble.Columns.Clear()
         Dataensemble.Rows.Clear()
 

@@ -41,11 +41,12 @@ Public Class AutoComplete
                 With dataset.Tables(0).Rows(I)
                     ligne = .Item(0).ToString & " "
                     ligne = ligne & .Item(1).ToString & " né(e) le "
-                    ' A missing or invalid birth date throws here; the Catch then stops the loop,
-                    ' leaving SI_ListPatient partly filled.
-                    sDate = CDate(.Item(2).ToString)
-                    ' Day and month are not zero-padded, e.g. 5 March 1980 gives "5/3/1980".
-                    ligne = ligne & sDate.Day & "/" & sDate.Month & "/" & sDate.Year
+                    ' A missing or invalid birth date leaves the date part empty and the loop goes on.
+                    If IsDate(.Item(2).ToString) Then
+                        sDate = CDate(.Item(2).ToString)
+                        ' Day and month are not zero-padded, e.g. 5 March 1980 gives "5/3/1980".
+                        ligne = ligne & sDate.Day & "/" & sDate.Month & "/" & sDate.Year
+                    End If
                 End With
                 SI_ListPatient.Add(ligne)
             Next I
@@ -56,10 +57,11 @@ Public Class AutoComplete
     Public Shared Sub getAutoComplete()
         Dim s As String, dsTemp As New Data.DataSet
         Try
+            SI_KeyWords.Clear()
             dsTemp = SQL.connex("select V3_notes From PatientNew WHERE V3_notes <> ''")
             Consultations.keyword_ProgressBar.Value = 0
             ' With no matching rows this is -1, which ProgressBar rejects, so the Catch leaves
-            ' SI_KeyWords unchanged.
+            ' SI_KeyWords empty.
             Consultations.keyword_ProgressBar.Maximum = dsTemp.Tables(0).Rows.Count - 1
             Consultations.keyword_ProgressBar.Minimum = 0
             For i = 0 To dsTemp.Tables(0).Rows.Count - 1
@@ -71,9 +73,10 @@ Public Class AutoComplete
                 s = Replace(s, ".", "")
                 Dim arrTemp = Split(s, ",")
                 For j = 0 To UBound(arrTemp)
-                    ' SI_KeyWords is never cleared, so each call appends again, with duplicates
-                    ' and empty entries included.
-                    SI_KeyWords.Add(arrTemp(j).Trim)
+                    ' SI_KeyWords is cleared before the loop; empty entries are skipped.
+                    If arrTemp(j).Trim <> "" Then
+                        SI_KeyWords.Add(arrTemp(j).Trim)
+                    End If
                 Next
             Next
         Catch ex As Exception

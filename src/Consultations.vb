@@ -42,7 +42,6 @@ Public Class Consultations
         AutoComplete.Saisie_Intelligente_search()
         AutoComplete.Saisie_Intelligente_NewPatient()
         keyword_ProgressBar.Visible = True
-        AutoComplete.SI_KeyWords.Clear()
         AutoComplete.getAutoComplete()
         keyword_ProgressBar.Visible = False
         txtKeyword.AutoCompleteCustomSource = AutoComplete.SI_KeyWords

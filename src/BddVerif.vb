@@ -410,11 +410,14 @@ Public Class BddVerif
         ' it into code 5.
         connect.Open()
 
-        myCommand = New OleDb.OleDbCommand(requete)
-        myDataAdapter = New OleDb.OleDbDataAdapter(myCommand)
-        myCommand.Connection = connect
-        myDataAdapter.FillSchema(mydataset, SchemaType.Mapped, table)
-        connect.Close()
+        Try
+            myCommand = New OleDb.OleDbCommand(requete)
+            myDataAdapter = New OleDb.OleDbDataAdapter(myCommand)
+            myCommand.Connection = connect
+            myDataAdapter.FillSchema(mydataset, SchemaType.Mapped, table)
+        Finally
+            connect.Close()
+        End Try
 
         Try
             For Each column In mydataset.Tables(0).Columns
@@ -447,10 +450,11 @@ Public Class BddVerif
         For Each original As DictionaryEntry In Hash_OriginalTable
             If Not Hash_CurrentTable.ContainsKey(original.Key) Then
                 log += "Erreur : le champs " + original.Key + " est manquant dans la table : " + table + vbCrLf
-                resultat = False
                 If update Then
-                    ' In repair mode, the result of this ADD replaces resultat.
-                    resultat = updateBDD(table, original.Key, original.Value, True)
+                    ' In repair mode, a failed ADD makes resultat False.
+                    If Not updateBDD(table, original.Key, original.Value, True) Then resultat = False
+                Else
+                    resultat = False
                 End If
             End If
         Next
@@ -465,9 +469,10 @@ Public Class BddVerif
                     log += "Le champ : " + current.Key + " n'est pas utilisé, supprimez-le." + vbCrLf
                 Else
                     log += "Erreur de taille du champ sur le champ : " + current.Key + " qui devrait être : " + Hash_OriginalTable(current.Key) + " et qui est " + current.Value + vbCrLf
-                    resultat = False
                     If update Then
-                        If updateBDD(table, current.Key, Hash_OriginalTable(current.Key), False) Then resultat = True
+                        If Not updateBDD(table, current.Key, Hash_OriginalTable(current.Key), False) Then resultat = False
+                    Else
+                        resultat = False
                     End If
                 End If
             End If

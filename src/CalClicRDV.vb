@@ -156,6 +156,10 @@ Public Class CalClicRDV
             log("[ClicRDV] La connexion a clicRDV a échoué. Erreur : " + ex.Message)
             Return False
 
+        Finally
+            If response IsNot Nothing Then
+                response.Close()
+            End If
         End Try
     End Function
 
@@ -248,6 +252,10 @@ Public Class CalClicRDV
             log("[Request_clicRDV] erreur :" & ex.Message)
             Return ""
 
+        Finally
+            If response IsNot Nothing Then
+                response.Close()
+            End If
         End Try
 
     End Function

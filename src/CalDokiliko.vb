@@ -73,7 +73,7 @@ Public Class CalDokiliko
         If daynow = True Then
 
             ' Equal begin and end dates cover a single day.
-            duree = "&begin=" & date1 & "&end=" & date1
+            duree = "&begin=" & Format(Now, "yyyy-MM-dd") & "&end=" & Format(Now, "yyyy-MM-dd")
 
         Else
             duree = "&begin=" & date1 & "&end=" & date2

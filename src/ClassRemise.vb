@@ -16,8 +16,8 @@ Public Class ClassRemise
             clw.AtteindreSignet("nombre_cheque", nbcheque)
             clw.AtteindreSignet("periode", _periode)
             clw.AtteindreSignet("reference", ClassVelriNix.GetReference)
-            ' Keeps the first ten characters, which removes the time that Date.ToString appends.
-            clw.AtteindreSignet("date", "Générée le " + Now.Date.ToString.Substring(0, 10))
+            ' The date in the culture's short form, without the time.
+            clw.AtteindreSignet("date", "Générée le " + Now.ToShortDateString)
             clw.CreerTableauRemise("brouillard", dts_cheques)
 
 

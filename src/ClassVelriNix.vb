@@ -143,6 +143,7 @@ Public Class ClassVelriNix
         Dim main_diag As String = SQL.read("select count(*) from patientnew where maindiag<>'NS' and year(datepremconsult)=" & year)
         Dim perso As String = SQL.read("select count(*) from patientnew where personnalite<>'NS' and year(datepremconsult)=" & year)
 
+        If CDbl(patientcount) = 0 Then Return False
         pc_diag_main = CDbl(main_diag) / CDbl(patientcount) * 100
         pc_perso = CDbl(perso) / CDbl(patientcount) * 100
 

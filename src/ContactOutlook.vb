@@ -103,7 +103,7 @@ Public Class ContactOutlook
                 HomeTel = ds.Tables(0).Rows(k)("TelFixe").ToString
                 ' The appelmasque setting is put in front of the mobile number, and only the
                 ' Mobile field gets it.
-                Mobile = appelMasque + ds.Tables(0).Rows(k)("TelPort").ToString
+                Mobile = If(ds.Tables(0).Rows(k)("TelPort").ToString = "", "", appelMasque + ds.Tables(0).Rows(k)("TelPort").ToString)
                 MobileClear = ds.Tables(0).Rows(k)("TelPort").ToString
                 adresse1 = ds.Tables(0).Rows(k)("Adresse1").ToString
                 adresse2 = ds.Tables(0).Rows(k)("Adresse2").ToString
@@ -328,9 +328,10 @@ Public Class ContactOutlook
             Catch ex2 As Exception
                 Try
                     Process.Start("OUTLOOK.EXE")
-                    ' Fixed two-second wait for Outlook to open its window. Nothing checks that it
-                    ' did.
+                    ' Fixed two-second wait for Outlook to open its window. If no window is open by
+                    ' then, the Contacts folder is displayed in a new one.
                     System.Threading.Thread.Sleep(2000)
+                    If OUTLOOKAPP.ActiveExplorer Is Nothing Then OUTLOOKAPP.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderContacts).Display()
                 Catch ex3 As Exception
                     MsgBox(ex3.Message)
                 End Try

@@ -25,6 +25,7 @@ Namespace Global.Microsoft.Office.Interop.Outlook
 
     <Global.System.Runtime.InteropServices.ProgId("Outlook.Application")>
     Public Class Application
+        Public ReadOnly Session As New [NameSpace]
         Public Function ActiveExplorer() As Explorer
             Return New Explorer
         End Function
@@ -53,6 +54,8 @@ Namespace Global.Microsoft.Office.Interop.Outlook
                 Return New Items With {.Kind = Kind}
             End Get
         End Property
+        Public Sub Display() ' no window here: the folder's items are already at hand
+        End Sub
     End Class
     Public Class Folder
         Inherits MAPIFolder

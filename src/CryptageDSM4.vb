@@ -68,21 +68,22 @@ Public Class CryptageDSM4
         Dim stConnexionFinal As String = strOleDbConnex & strPath & strPassword
 
         Try
-            Dim MyConnex As New OleDbConnection
-            Dim MyCommand As New OleDbCommand(strRequete, MyConnex)
-            Dim MyDataAdapter As New OleDbDataAdapter(MyCommand)
+            Using MyConnex As New OleDbConnection
+                Dim MyCommand As New OleDbCommand(strRequete, MyConnex)
+                Dim MyDataAdapter As New OleDbDataAdapter(MyCommand)
 
-            MyConnex.ConnectionString = stConnexionFinal
-            MyCommand.Connection = MyConnex
+                MyConnex.ConnectionString = stConnexionFinal
+                MyCommand.Connection = MyConnex
 
-            MyConnex.Open()
+                MyConnex.Open()
 
-            Dim MyDataSet As New DataSet
-            MyDataAdapter.Fill(MyDataSet)
+                Dim MyDataSet As New DataSet
+                MyDataAdapter.Fill(MyDataSet)
 
-            MyConnex.Close()
+                MyConnex.Close()
 
-            Return MyDataSet
+                Return MyDataSet
+            End Using
 
         Catch ex As Exception
             ' The user sees the error here and the caller gets an empty DataSet with no tables

@@ -10,6 +10,7 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
+        Implements IDisposable
         Public Property ConnectionString As String
         Friend Cn As SqliteConnection
 
@@ -20,6 +21,10 @@ Namespace Global.System.Data.OleDb
         Public Sub Close()
             If Cn IsNot Nothing Then Cn.Dispose()
             Cn = Nothing
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
         End Sub
     End Class
 

@@ -362,6 +362,7 @@ Public Class DSM
         DSM_Dic.Add("233", "Déambulation associée à un trouble mental")
         ' Highest key in the DSM5 table. A new entry needs a key that is not already used above.
         DSM_Dic.Add("234", "Absence de diagnostic")
+        Return True
 
     End Function
 

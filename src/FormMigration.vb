@@ -40,7 +40,7 @@ Public Class FormMigration
 
         Dim patientid As Integer
         Dim infos_patient_erreur As String = ""
-        Dim clediag As String
+        Dim clediag As String = ""
 
         ' Maximum comes from a separate count query, while the loop walks the rows of a second
         ' query. Value may not exceed Maximum, so an extra row between the two queries makes the

@@ -45,9 +45,8 @@ Public Class FormNavigateur
                 If ContactOutlook.GetVersion() Then
                     ContactOutlook.senMailviaOutlook(mail_patient, "[PSY] : Vos tests psychologiques en ligne.", mail_txt)
                 Else
-                    ' The mailto fallback passes only the address; the body and both links are not
-                    ' carried over.
-                    System.Diagnostics.Process.Start("mailto:" & mail_patient)
+                    ' The mailto fallback carries the subject and the body with both links.
+                    System.Diagnostics.Process.Start("mailto:" & mail_patient & "?subject=" & Uri.EscapeDataString("[PSY] : Vos tests psychologiques en ligne.") & "&body=" & Uri.EscapeDataString(mail_txt))
                 End If
             Else
                 MsgBox("Aucune adresse e-mail n'existe pour ce patient." & vbNewLine & "Le mail ne peut être envoyé", MsgBoxStyle.Exclamation, "Envoie de notification impossible")

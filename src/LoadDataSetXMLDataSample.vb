@@ -112,8 +112,8 @@ Public Class LoadDataSetXMLDataSample
 
     ' Create and load the Schema into the XmlDataDocument's DataSet
     Sub ParseSchema(ByVal schema As String)
-        ' A schema error is only written to the console and does not stop Run, which goes on to
-        ' load the XML regardless.
+        ' A schema error is written to the console and then passed on to Run, which stops before
+        ' loading the XML.
         Dim fs As StreamReader = Nothing
         Try
             ' The schema has to be in the DataSet before Load. XmlDataDocument does not accept new
@@ -122,6 +122,7 @@ Public Class LoadDataSetXMLDataSample
             myXmlDataDocument.DataSet.ReadXmlSchema(fs)
         Catch e As Exception
             Console.WriteLine("Exception: " + e.ToString())
+            Throw
         Finally
             'Added a finally block to make sure we close the Filestream
             If fs IsNot Nothing Then

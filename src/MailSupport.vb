@@ -268,6 +268,10 @@ Public Class MailSupport
             _Message.Body = CStr(_body) 'Et enfin, on introduit le corps du message
             ' The handler is attached before sending so the completion cannot be missed.
             AddHandler _Smtp.SendCompleted, AddressOf SendCompletedCallback
+            AddHandler _Smtp.SendCompleted, Sub(s As Object, ev As AsyncCompletedEventArgs)
+                                                _Message.Dispose()
+                                                DirectCast(s, SmtpClient).Dispose()
+                                            End Sub
 
             Dim token As String = "test message1"
 
@@ -278,6 +282,8 @@ Public Class MailSupport
         Catch ex As Exception
 
             log("[SendRapport] Erreur : " + ex.Message)
+            MailSupport.BtnSend.Enabled = True
+            MailSupport.BtnSend.Text = "Envoyer mon message"
             MsgBox("Une erreur est survenue lors de l'envoie du rapport d'erreur." + vbCr + vbLf + "Merci de consulter l'aide du logiciel", MsgBoxStyle.Critical, "Echec de l'envoir du rapport d'erreur")
 
         End Try
@@ -485,6 +491,7 @@ Public Class MailSupport
                     ListeVersionRegistre.Add("Absent")
                 Else
                     ListeVersionRegistre.Add("Présent")
+                    LocalRegistryKey.Close()
                 End If
                 LocalRegistryKey = Nothing
             Next iVersion

@@ -274,6 +274,7 @@ Public Class Manage_table_therapie
 
     Private Function save_all() As Boolean
         Dim idx As Integer
+        Dim ok As Boolean = True
         Try
             ' Count - 2 stops before the last grid row, which is the empty placeholder for a new
             ' entry.
@@ -284,12 +285,12 @@ Public Class Manage_table_therapie
                     idx = "99999"
                 End Try
                 If isIDXexist(idx) Then
-                    update_(i)
+                    If Not update_(i) Then ok = False
                 Else
-                    Insert_(i)
+                    If Not Insert_(DGV_therapie.Rows(i).Cells(1).Value.ToString, If(DGV_therapie.ColumnCount = 3, StringToInteger(DGV_therapie.Rows(i).Cells(2).Value.ToString), 0)) Then ok = False
                 End If
             Next i
-            Return True
+            Return ok
         Catch ex As Exception
             log("Erreur ! Table Management : " + ex.Message)
             MsgBox("La table n'a pas été mise à jour.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Erreur lors de la mise à jour")
@@ -356,8 +357,12 @@ Public Class Manage_table_therapie
                               "(cela permettra ensuite de supprimer cette référence puisqu'elle ne sera plus utilisée) ?", MsgBoxStyle.OkCancel, "Suppression") = MsgBoxResult.Ok Then
                         ' Both referencing tables are repointed to the entry selected in the
                         ' combo, and the old entry itself is not deleted here. After this,
-                        ' check_containte returns False, so a second Supprimer removes it. If the
-                        ' combo shows the same entry being deleted, nothing changes.
+                        ' check_containte returns False, so a second Supprimer removes it. With no
+                        ' entry selected in the combo, or the same entry, nothing is changed.
+                        If getidx_from_combo() = 9999 Or getidx_from_combo() = indexASupprimer Then
+                            MsgBox("Aucune modification n'a été faite.", MsgBoxStyle.Exclamation, "Echec de la suppression")
+                            Exit Sub
+                        End If
                         SQL.connex_Action("update patientnew set therapie=" + getidx_from_combo().ToString + " where therapie = " + indexASupprimer.ToString)
                         SQL.connex_Action("update consultationnew set typeconsultation=" + getidx_from_combo().ToString + " where typeconsultation=" + indexASupprimer.ToString)
                         MsgBox("La mise à jour a été effectuée, vous pouvez désormais supprimer cet item.", MsgBoxStyle.Information, "Remplacement réussi")

@@ -1,9 +1,9 @@
 Public Class ManualBackup
     ''' <summary>
-    ''' Shared, so this is computed once per run, when the class is first used. Reopening the dialog
-    ''' later in the same session shows the same count, even after a backup.
+    ''' Computed each time the dialog loads, so reopening it later in the same session shows the
+    ''' current count.
     ''' </summary>
-    Shared joursdepuisbackup As Long = DateDiff(DateInterval.Day, My.Settings.LastDateBackup, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+    Shared joursdepuisbackup As Long
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -39,6 +39,7 @@ Public Class ManualBackup
         Else
             ' The day count goes between cas1 and cas2; VB does not escape backslashes, so both
             ' are raw RTF.
+            joursdepuisbackup = DateDiff(DateInterval.Day, My.Settings.LastDateBackup, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
             RichTextBox1.Rtf = cas1 & joursdepuisbackup.ToString & cas2
         End If
 

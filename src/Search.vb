@@ -27,7 +27,7 @@ Public Class Search
         Dim ds As DataSet
         ds = SQL.connex("SELECT * FROM Origines")
         For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
-            If ds.Tables(0).Rows(i).Item("LibelleOrigine") <> "" Then            ' on ne met pas les entrées avec aucun texte
+            If ds.Tables(0).Rows(i).Item("LibelleOrigine").ToString <> "" Then            ' on ne met pas les entrées avec aucun texte
                 filtrecbo_origines.Items.Add(ds.Tables(0).Rows(i).Item("LibelleOrigine").ToString)
             End If
         Next

@@ -18,6 +18,7 @@ Public Class Started
         If IsNothing(Consultations) Then
             MsgBox("Vous devez d'abord fermer votre fichier actuel avant d'en créer un nouveau !", vbExclamation + vbOKOnly, "Information")
             Me.Dispose()
+            Exit Sub
         End If
 
         'vide les paramètres d'acces à la base de données
@@ -254,7 +255,7 @@ Public Class Started
     Private Function CreatePassword(mdp As String) As Boolean
         'On créer le mot de passe ici
         Dim DAOEngine As New DAO.DBEngine
-        Dim MaBase As DAO.Database
+        Dim MaBase As DAO.Database = Nothing
         Dim cheminfichier As String
         Try
             cheminfichier = enigma.Decoding(My.Settings.CheminAcces)
@@ -270,6 +271,12 @@ Public Class Started
             Return True
         Catch ex As Exception
             ClassVelriNix.log("Erreur création du mot de passe : " & ex.Message)
+            If MaBase IsNot Nothing Then
+                Try
+                    MaBase.Close()
+                Catch
+                End Try
+            End If
             Return False
         End Try
     End Function

@@ -28,8 +28,8 @@ Public Class fichier
                 zip.Comment = "backup of source file : " & source & " datetime : " & DateTime.Now.ToString()
 
                 zip.Password = "ZIP_PASSWORD_PREFIX|" & enigma.Decoding(My.Settings.Acces)
-                zip.AddFile(source, "\")
                 zip.Encryption = EncryptionAlgorithm.WinZipAes256
+                zip.AddFile(source, "\")
                 IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(target))
                 zip.Save(target)
 
@@ -37,6 +37,7 @@ Public Class fichier
 
         Catch ex As Exception
             ClassVelriNix.log("Erreur lors de la création de la sauvegarde automatique. erreur " & ex.Message)
+            Throw
 
 
         End Try
@@ -223,7 +224,6 @@ Public Class fichier
                     Dim DirectorySource As String
 
                     DirectorySource = My.Settings.LastFolderBackup
-                    DirectorySource = ""
 
                     Dim lastslash As Integer
                     lastslash = DirectorySource.LastIndexOf("\")

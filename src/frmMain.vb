@@ -240,7 +240,7 @@ Public Class frmMain
         ' Backup_label after the strip is refreshed, for example by clicking it.
         If My.Settings.alert Then
             If Not My.Settings.MakeManualBackup Then
-                r = MsgBox("Voulez vous réactiver les sauvegardes automatiques (recommandé) ?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Assistance")
+                r = MsgBox("Voulez vous réactiver les sauvegardes automatiques (recommandé) ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Assistance")
                 If r = Microsoft.VisualBasic.MsgBoxResult.Yes Then
                     My.Settings.MakeManualBackup = True
                 End If
@@ -926,6 +926,7 @@ Public Class frmMain
     Private Sub Message456_Click(sender As System.Object, e As System.EventArgs) Handles Message456.Click
         ' recupère le chemin d'acces
         Dim Bdd As String = Decoding(My.Settings.CheminAcces)
+        If Bdd.Length < 4 Then Exit Sub
         ' Drops four characters (the dot and extension) and appends "_dossiers\". For example,
         ' "C:\Cab\cabinet.mdb" gives "C:\Cab\cabinet_dossiers\".
         Dim RepertoireDossier As String = CStr(Bdd.Substring(0, Bdd.Length() - 4)) & "_dossiers" & IO.Path.DirectorySeparatorChar

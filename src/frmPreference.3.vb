@@ -195,11 +195,11 @@ Partial Public Class frmPreference
 
         txt = ClassVelriNix.GetReference()
         ' GetReference is expected to hold a hyphen, as in "RC-0042" giving "RC" and "0042".
-        ' Without one, ref(1) throws IndexOutOfRangeException. A prefix that holds a hyphen is cut
-        ' at its first hyphen.
+        ' Without one, the prefix box is left empty and the whole text goes to the number box. The
+        ' text is cut at its last hyphen, so a prefix that holds a hyphen is kept whole.
         ref = txt.Split("-"c)
-        Me.txt_ref_prefixe.Text = ref(0)
-        Me.txt_ref_num.Text = ref(1)
+        Me.txt_ref_prefixe.Text = String.Join("-", ref, 0, ref.Length - 1)
+        Me.txt_ref_num.Text = ref(ref.Length - 1)
 
 
         Me.chkSynchro.Checked = My.Settings.synchroOutlook

@@ -40,7 +40,8 @@ Partial Public Class frmPreference
             ProgressBar_keywords.Minimum = 0
 
             For Each item In list_mots_cles
-                ProgressBar_keywords.Value += 1
+                ProgressBar_keywords.Maximum = list_mots_cles.Count
+                ProgressBar_keywords.Value = list_mots_cles.IndexOf(item) + 1
                 ClassVelriNix.log("Mot clé dont l'occurence est de " & occurence.ToString & " == > " & item.ToString)
                 V3Note_replaceInAllpatient(item.ToString, "")
             Next

@@ -177,7 +177,7 @@ Public Class honoraires
             Case Is > 0
                 message = "Vous devez " & balance.ToString & devise & " au patient."
             Case Is < 0
-                message = "Le patient vous doit " & balance.ToString & devise
+                message = "Le patient vous doit " & Math.Abs(balance).ToString & devise
             Case Is = 0
                 message = "La balance est équilibrée."
 
@@ -229,6 +229,7 @@ Public Class honoraires
             ' Value is raised once per selected row, so it ends exactly at Maximum and is reset to
             ' 0 after the reload.
             ToolStripProgressBar1.Maximum = DGV_honoraires.SelectedRows.Count
+            ToolStripProgressBar1.Value = 0
 
             For Each seance As DataGridViewRow In DGV_honoraires.SelectedRows
 
@@ -269,6 +270,7 @@ Public Class honoraires
         'progress bar initialisation
         ToolStripProgressBar1.Minimum = 0
         ToolStripProgressBar1.Maximum = DGV_honoraires.SelectedRows.Count
+        ToolStripProgressBar1.Value = 0
 
         For Each seance As DataGridViewRow In DGV_honoraires.SelectedRows
 

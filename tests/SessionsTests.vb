@@ -91,7 +91,7 @@ Public Module SessionsTests
         o.btnHono.PerformClick()
         Dim h = Application.OpenForms.OfType(Of honoraires).Single()
         Check(h.DGV_honoraires.Rows.Count = 3 And h.DGV_honoraires.Rows(0).Cells(6).Value = "OUI" And h.DGV_honoraires.Rows(1).Cells(5).Value = -20, "fee history")
-        Check(h.StatusLbl.Text = "| 3 consultations." And h.ToolStripStatusLabel_balance.Text = "Le patient vous doit -80" & ClassVelriNix.devise, "balance: " & h.ToolStripStatusLabel_balance.Text)
+        Check(h.StatusLbl.Text = "| 3 consultations." And h.ToolStripStatusLabel_balance.Text = "Le patient vous doit 80" & ClassVelriNix.devise, "balance: " & h.ToolStripStatusLabel_balance.Text)
         h.Close()
         ClosePracticeFile()
     End Sub

@@ -35,12 +35,12 @@ Public Class preset
 
 
     ''' <summary>
-    ''' Seeds only keys whose title is empty, so existing presets are never overwritten. Index 2
-    ''' gives key "preset3" the title "nom du preset #2" and content "2".
+    ''' Seeds only keys whose title and content are both empty, so existing presets are never
+    ''' overwritten. Index 2 gives key "preset3" the title "nom du preset #2" and content "2".
     ''' </summary>
     Private Sub CreatePreset()
         For i = 0 To UBound(Preset)
-            If settings.GetValue_settings(Preset(i)) = "" Then
+            If settings.GetValue_settings(Preset(i)) = "" AndAlso settings.GetCommentaire_settings(Preset(i)) = "" Then
                 settings.SetValue_settings(Preset(i), "nom du preset #" & i.ToString(), i.ToString())
             Else
             End If
@@ -152,6 +152,7 @@ Public Class preset
     ''' their counter.
     ''' </summary>
     Private i As Integer
+    Private bTailleAppliquee As Boolean
 
     Public Sub initialiser_a_partir_options()
 
@@ -270,11 +271,12 @@ Public Class preset
 
     Private Sub cboTaille_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTaille.TextChanged
         Try
-            ' Empty or non-numeric text undoes the editor's last change. Numeric text goes through
-            ' CInt, which rounds to even: 10.5 gives 10 and 11.5 gives 12.
+            ' Empty or non-numeric text undoes the size last applied from this box, if any. Numeric
+            ' text goes through CInt, which rounds to even: 10.5 gives 10 and 11.5 gives 12.
             If Me.cboTaille.Text = "" Or IsNumeric(Me.cboTaille.Text) = False Then
                 'RAZ en undo ligne comme si rien ne s'etait produit
-                Me.txtObservations.Undo()
+                If bTailleAppliquee Then Me.txtObservations.Undo()
+                bTailleAppliquee = False
             Else
 
                 'récup style selection
@@ -285,6 +287,7 @@ Public Class preset
 
                 'recreer_style_selection
                 Me.recreer_style_selection()
+                bTailleAppliquee = True
                 Me.mettre_a_jour_barre_outil()
 
             End If
@@ -461,14 +464,12 @@ Public Class preset
         'Create a DataObject to hold data from the clipboard.
         Dim iData As IDataObject = Clipboard.GetDataObject()
 
-        'check for presence of text.
-        If (iData.GetDataPresent(DataFormats.Text)) Then
-            txtObservations.SelectedText = iData.GetData(DataFormats.Text)
-        End If
-
         'check for presence of RTF.
         If (iData.GetDataPresent(DataFormats.Rtf)) Then
             txtObservations.SelectedRtf = iData.GetData(DataFormats.Rtf)
+        'check for presence of text.
+        ElseIf (iData.GetDataPresent(DataFormats.Text)) Then
+            txtObservations.SelectedText = iData.GetData(DataFormats.Text)
         End If
 
     End Sub
@@ -850,5 +851,6 @@ Public Class preset
     Private Sub txtObservations_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtObservations.SelectionChanged
         recuperer_style_selection()
         mettre_a_jour_barre_outil()
+        bTailleAppliquee = False
     End Sub
 End Class

@@ -18,8 +18,8 @@ Public Class rapport
             result(3) = 0.0
             Return result
         End If
-        Dim XMax As Double = 0.0
-        Dim XMin As Double = 9999
+        Dim XMax As Double = Xi(0)
+        Dim XMin As Double = Xi(0)
         For index = 0 To Xi.Length - 1
             If Xi(index) > XMax Then XMax = Xi(index)
             If Xi(index) < XMin Then XMin = Xi(index)

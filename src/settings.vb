@@ -246,7 +246,7 @@ Public Class settings
             ' on récupere le nom du type de doc
             ' on récupere le chemin d'acces
 
-            My.Computer.FileSystem.CopyFile(filename, path + namefile)
+            My.Computer.FileSystem.CopyFile(filename, path + namefile, True)
 
             Select Case type
                 Case "facture"

@@ -43,10 +43,13 @@ Public Class velrinix_update
                 webRequest.Proxy = Nothing
             End If
             ' Envoi de la requete et recepetion de la reponse
-            Dim webResponse As System.Net.HttpWebResponse = DirectCast(webRequest.GetResponse(), System.Net.HttpWebResponse)
-            Dim mystream As System.IO.Stream = webResponse.GetResponseStream
-            Dim sr As New System.IO.StreamReader(mystream)
-            Dim strReponse = sr.ReadToEnd()
+            Dim strReponse As String = ""
+            Using webResponse As System.Net.HttpWebResponse = DirectCast(webRequest.GetResponse(), System.Net.HttpWebResponse)
+                Dim mystream As System.IO.Stream = webResponse.GetResponseStream
+                Using sr As New System.IO.StreamReader(mystream)
+                    strReponse = sr.ReadToEnd()
+                End Using
+            End Using
             'Création d'un  flux XmlTextReader avec la chaine obtenue par le serveur ci dessous
             Dim xtr = New Xml.XmlTextReader(New System.IO.StringReader(strReponse))
             xtr.XmlResolver = Nothing

@@ -69,7 +69,7 @@ Public Class zip
                 For Each sr As String In zip.EntryFileNames
                     ' Each matching entry is checked on its own. An entry that leaves the folder
                     ' is skipped and logged, not fatal.
-                    If sr.Contains(Name) Then
+                    If sr.StartsWith(Name & "/", StringComparison.OrdinalIgnoreCase) Then
                         If Not EntreeDansDossier(_LocalPath, sr) Then
                             ClassVelriNix.log("[ExtractDocumentsPatientFromZip] L'entrée " & sr & " sort du dossier " & _LocalPath & " et n'est pas extraite.")
                             Continue For
@@ -315,10 +315,10 @@ Public Class zip
             _list.Clear()
             For Each currdir In IO.Directory.GetDirectories(_LocalPath)
 
-                ' Only files directly in the folder are counted. Delete is not recursive, so a
-                ' folder holding only subfolders throws, and the whole clean returns False.
-                If System.IO.Directory.GetFiles(currdir).Length = 0 Then
-                    IO.Directory.Delete(currdir)
+                ' Files in subfolders are counted too. A folder with no file at any depth is
+                ' deleted with its empty subfolders.
+                If System.IO.Directory.GetFiles(currdir, "*", IO.SearchOption.AllDirectories).Length = 0 Then
+                    IO.Directory.Delete(currdir, True)
                     Console.WriteLine("Supprime le Dossier : " & currdir)
                 Else
                     _list.Add(currdir)
@@ -354,9 +354,8 @@ Public Class zip
         ' Also overwrites the shared _zipfile until the next Initialize.
         _zipfile = filename
         Dim _localpath As String = _file.DirectoryName & "\"
-        ' Replaces the shared password, so later calls to isValide and unzip in the same run use
-        ' this value.
-        _zipMotdepasse = "ph6SWa3erut8Unep7dustexub|" & clearpassword
+        ' The password for this archive is kept local to this call.
+        Dim motdepasse As String = "ph6SWa3erut8Unep7dustexub|" & clearpassword
         ClassVelriNix.log("[ZIP Ectract] Le fichier <" & filename & "> va être extrait dans le répertoire : " & _localpath)
         If ZipFile.IsZipFile(filename) = False Then
             ClassVelriNix.log(filename & " n'est pas une achive zip valide")
@@ -364,7 +363,7 @@ Public Class zip
             Return False
         End If
 
-        If ZipFile.CheckZipPassword(filename, _zipMotdepasse) = False Then
+        If ZipFile.CheckZipPassword(filename, motdepasse) = False Then
             ClassVelriNix.log("Le mot de passe est incorrect")
             Return False
         End If
@@ -372,7 +371,7 @@ Public Class zip
         Try
             Dim firstentry As String
             Using zip As ZipFile = ZipFile.Read(filename)
-                zip.Password = _zipMotdepasse
+                zip.Password = motdepasse
 
                 ' Read before extraction. On an empty archive First throws, and the catch returns
                 ' False.

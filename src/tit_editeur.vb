@@ -93,6 +93,7 @@ Public Class tit_editeur
     ''' page.
     ''' </summary>
     Private ipage As Integer
+    Private bTailleAppliquee As Boolean
 
     ''' <summary>
     ''' Receives the edited RTF on save. It must be set before SaveModif runs, or the assignment
@@ -534,14 +535,16 @@ Public Class tit_editeur
     Private Sub cboTaille_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboTaille.TextChanged
 
         Try
-            ' Text that is empty or not numeric is never applied as a size. The last edit of the
-            ' rich text is undone instead.
+            ' Text that is empty or not numeric is never applied as a size. The size last applied
+            ' from this box, if any, is undone instead.
             If cboTaille.Text = "" Or Not IsNumeric(cboTaille.Text) Then
-                titRichTxtCtrl.Undo()
+                If bTailleAppliquee Then titRichTxtCtrl.Undo()
+                bTailleAppliquee = False
             Else
                 recuperer_style_selection()
                 oStyle_selection.taille = CInt(cboTaille.Text)
                 recreer_style_selection()
+                bTailleAppliquee = True
                 mettre_a_jour_barre_outil()
             End If
         Catch ex As Exception
@@ -600,6 +603,7 @@ Public Class tit_editeur
     Private Sub titRichTxtCtrl_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles titRichTxtCtrl.SelectionChanged
         recuperer_style_selection()
         mettre_a_jour_barre_outil()
+        bTailleAppliquee = False
     End Sub
 
     Private Sub titRichTxtCtrl_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles titRichTxtCtrl.TextChanged

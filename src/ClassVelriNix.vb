@@ -291,6 +291,7 @@ Public Class ClassVelriNix
             Dim reponseStream As IO.Stream = reponse.GetResponseStream()
             Dim readStream As New IO.StreamReader(reponseStream)
             Dim receiveStream As String = readStream.ReadToEnd()
+            reponse.Close()
 
             Select Case receiveStream
                 Case 0

@@ -172,6 +172,7 @@ Partial Public Class frmPreference
             Dim reader As New StreamReader(webStream)
             Dim line As String
             line = reader.ReadToEnd
+            myHttpWebResponse.Close()
             Return line
         Catch ex As Exception
             ' Any failure, including a non-success HTTP status, yields an empty string rather than

@@ -14,7 +14,7 @@ Public Class Facturation
             Dim optional_client As String = test_client.Tables(0).Rows(0)(2) + Chr(13) + test_client.Tables(0).Rows(0)(3) + Chr(13) + test_client.Tables(0).Rows(0)(4) + " " + test_client.Tables(0).Rows(0)(5)
 
             wrd.OuvrirFichier(cheminModeleDocument)
-            wrd.AtteindreSignet("date", DateAndTime.Now.Date.ToString().Substring(0, 10))
+            wrd.AtteindreSignet("date", Now.ToShortDateString)
             wrd.AtteindreSignet("nofacture", noFacture)
             wrd.AtteindreSignet("client", nom_prenom + Chr(13) + optional_client)
             wrd.AtteindreSignet("nom_client", nom_prenom)

@@ -103,6 +103,9 @@ Public Module Backups
         Dim vcb = MakeVcb("auto", "secret77")
         Dim vc0 = Path.Combine(Work, "auto_dossiers", "_sytem.vc0")
         Check(Ionic.Zip.ZipFile.IsZipFile(vc0), "written on closing")
+        Using z = Ionic.Zip.ZipFile.Read(vc0)
+            Check(z.Entries.All(Function(e) e.Encryption = Ionic.Zip.EncryptionAlgorithm.WinZipAes256), "AES-encrypted")
+        End Using
         File.SetLastWriteTime(vc0, Now.AddHours(-1))
         OpenWith(vcb, "secret77")
         AppSettings.MakeManualBackup = False
@@ -118,12 +121,14 @@ Public Module Backups
         Dim vcb = MakeVcb("menage", "secret77")
         Dim dossiers = Path.Combine(Work, "menage_dossiers")
         Directory.CreateDirectory(Path.Combine(dossiers, "Vide_Paul"))
+        Directory.CreateDirectory(Path.Combine(dossiers, "Vide_Marc", "courriers"))
         Directory.CreateDirectory(Path.Combine(dossiers, "Durand_Ana"))
         File.WriteAllText(Path.Combine(dossiers, "Durand_Ana", "cr.txt"), "compte rendu")
         OpenWith(vcb, "secret77")
         Global.VelriNix.SQL.connex("insert into PatientNew (Nom, Prenom, Actif) values ('Durand', 'Ana', false)")
         Check(zip.CleanDossierPatient(), "clean ran")
-        Check(Not Directory.Exists(Path.Combine(dossiers, "Vide_Paul")) And Not Directory.Exists(Path.Combine(dossiers, "Durand_Ana")), "empty dropped, inactive archived")
+        Check(Not Directory.Exists(Path.Combine(dossiers, "Vide_Paul")) And Not Directory.Exists(Path.Combine(dossiers, "Vide_Marc")) And
+              Not Directory.Exists(Path.Combine(dossiers, "Durand_Ana")), "empty dropped (also with an empty subfolder), inactive archived")
         Using z = Ionic.Zip.ZipFile.Read(Path.Combine(dossiers, "inactifs.zip"))
             Check(z.EntryFileNames.Any(Function(n) n.EndsWith("Durand_Ana/cr.txt")), "in inactifs.zip")
         End Using

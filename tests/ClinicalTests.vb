@@ -155,6 +155,10 @@ Public Module Clinical
                 Answers.Enqueue(DialogResult.Cancel)
                 f.SupprimerToolStripMenuItem1.PerformClick()
                 Check(Shown.Any(Function(s) s.Contains("utilisé")) And Consultations.Lire("SELECT count(*) FROM therapie WHERE idx=2") = "1", "used row kept")
+                f.ToolStripComboBox1.SelectedIndex = -1
+                Answers.Enqueue(DialogResult.OK)
+                f.SupprimerToolStripMenuItem1.PerformClick()
+                Check(Column("therapie") = "2", "no replacement chosen: the patient keeps the approach")
             End Sub)
         Check(c.cbo_therapie.Items.Contains("TCC adulte") And Not c.cbo_therapie.Items.Contains("TCC"), "working window combo refilled")
         Through(Of Manage_table_therapie)(c.mnuDiagnostics,

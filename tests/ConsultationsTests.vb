@@ -152,9 +152,13 @@ Public Module ConsultationsTests
         c.mnuActif.PerformClick()
         Check(Db("select count(*) from PatientNew where PatientID=2 and Actif=false") = "1" And c.lblStatutPatient.Text = langue.label(488), "file closed")
         Check(Not Directory.Exists(docs) And File.Exists(Path.Combine(Work, "actif_dossiers", "inactifs.zip")), "documents zipped")
+        Using z As New Ionic.Zip.ZipFile(Path.Combine(Work, "actif_dossiers", "inactifs.zip"))
+            z.AddEntry("MARTIN_Annette/cr.txt", "une autre patiente")
+            z.Save()
+        End Using
         c.mnuActif.PerformClick()
         Check(Db("select count(*) from PatientNew where PatientID=2 and Actif=true") = "1", "file reopened")
-        Check(File.ReadAllText(Path.Combine(docs, "bilan.txt")) = "bilan", "documents back")
+        Check(File.ReadAllText(Path.Combine(docs, "bilan.txt")) = "bilan" And Not Directory.Exists(Path.Combine(Work, "actif_dossiers", "MARTIN_Annette")), "her documents back, and no one else's")
         ClosePracticeFile()
     End Sub
 

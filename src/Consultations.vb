@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 ''' <summary>
 ''' Main working window, MDI child of frmMain (shown by frmMain.Init on its default instance):
 ''' patient list, patient card with its clinical file, one consultation tab per patient
-''' (Consultations.2.vb) and the doors to the other screens. Closing it re-encrypts the practice
+''' (Consultations.Onglets.vb) and the doors to the other screens. Closing it re-encrypts the practice
 ''' file (fichier.CryptFile), so only the .vcb remains on disk.
 ''' </summary>
 Public Class Consultations

@@ -199,7 +199,7 @@ Module Server
             New XElement("activation", -1), New XElement("typelicence", 0), New XElement("day", 0)))
     End Function
 
-    ' frmPreference.4.vb BtnGetUser (scoring=0/1) and ClassVelriNix.isPatientHaveQuestionnaire (user=idadmin|login).
+    ' frmPreference.Actions.vb BtnGetUser (scoring=0/1) and ClassVelriNix.isPatientHaveQuestionnaire (user=idadmin|login).
     Function GetUser(idadmin As String, scoring As String, user As String) As String
         Dim mine = Records("users.txt").Where(Function(r) r(0) = If(idadmin, "")).ToList()
         If user IsNot Nothing Then

@@ -7,7 +7,7 @@ Partial Public Class Consultations
     ''' <summary>
     ''' Opens (or, when already open, selects and, with avertir, says so by message 31) the
     ''' consultation tab of a patient. Called by the list and by the statistics screen
-    ''' (Ensemble.5.vb: "ID = n", id, True, True).
+    ''' (ensemble.Statistiques.vb: "ID = n", id, True, True).
     ''' </summary>
     Public Sub CreerOngletConsult(ByVal titre As String, ByVal idPatient As Integer, ByVal selectionner As Boolean, ByVal avertir As Boolean)
         Dim onglet As OngletConsult = OngletConsultation(idPatient)

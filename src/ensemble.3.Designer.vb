@@ -1,4 +1,0 @@
-Partial Class ensemble
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -720,8 +720,8 @@ Public Class Consultations
 
     Friend Sub Facturer(id As Integer)
         If id = 0 Then Exit Sub
-        If Dialog1.ShowDialog() = DialogResult.OK Then Facturation.MakeFacture(id)
-        Dialog1.Dispose()
+        If DialogFacture.ShowDialog() = DialogResult.OK Then Facturation.MakeFacture(id)
+        DialogFacture.Dispose()
     End Sub
 
     Friend Sub Imprimer(id As Integer)

@@ -68,18 +68,18 @@ Public Class Facturation
         Dim condition_date As String = ""
         Dim condition_x_last_facture As String = ""
 
-        If Dialog1.RadioDate.Checked = True Then
-            condition_date = " and (DateConsult between #" + Dialog1.DateTimePicker1.Value.Year.ToString() +
-                                                    "/" + Dialog1.DateTimePicker1.Value.Month.ToString() +
-                                                    "/" + Dialog1.DateTimePicker1.Value.Day.ToString()
-            condition_date += "# and #" + Dialog1.DateTimePicker2.Value.Year.ToString() +
-                                                    "/" + Dialog1.DateTimePicker2.Value.Month.ToString() +
-                                                    "/" + Dialog1.DateTimePicker2.Value.Day.ToString() + "# ) "
+        If DialogFacture.RadioDate.Checked = True Then
+            condition_date = " and (DateConsult between #" + DialogFacture.DateTimePicker1.Value.Year.ToString() +
+                                                    "/" + DialogFacture.DateTimePicker1.Value.Month.ToString() +
+                                                    "/" + DialogFacture.DateTimePicker1.Value.Day.ToString()
+            condition_date += "# and #" + DialogFacture.DateTimePicker2.Value.Year.ToString() +
+                                                    "/" + DialogFacture.DateTimePicker2.Value.Month.ToString() +
+                                                    "/" + DialogFacture.DateTimePicker2.Value.Day.ToString() + "# ) "
         End If
 
-        If Dialog1.RadioNFacture.Checked = True Then
+        If DialogFacture.RadioNFacture.Checked = True Then
             Try
-                Dim value = Dialog1.LastSeance.Text
+                Dim value = DialogFacture.LastSeance.Text
                 value = CInt(value).ToString()
                 condition_x_last_facture = " TOP " + value + " "
             Catch ex As Exception
@@ -87,7 +87,7 @@ Public Class Facturation
             End Try
         End If
 
-        If Dialog1.RadioAll.Checked = True Then
+        If DialogFacture.RadioAll.Checked = True Then
         End If
 
         SQL_consultation = "SELECT " + condition_x_last_facture + " DateConsult, TarifConsult, TypePaie, CodeBanque, honoraires FROM ConsultationNew" +
@@ -103,9 +103,9 @@ Public Class Facturation
             Return False
         End If
 
-        If editeFacture(SQL_consultation, SQL_Client, Dialog1.MaskedTextBox1.Text()) Then
-            settings.SetValue_settings("NoFacture", Dialog1.MaskedTextBox1.Text(), "")
-            If setFacture(idPatient, Dialog1.MaskedTextBox1.Text()) = False Then
+        If editeFacture(SQL_consultation, SQL_Client, DialogFacture.MaskedTextBox1.Text()) Then
+            settings.SetValue_settings("NoFacture", DialogFacture.MaskedTextBox1.Text(), "")
+            If setFacture(idPatient, DialogFacture.MaskedTextBox1.Text()) = False Then
                 Console.WriteLine("Le numéro de facture n'a pas pu être enregistré, consultation.vb l.2847")
             End If
             Return True

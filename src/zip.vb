@@ -349,7 +349,7 @@ Public Class zip
         End Try
     End Function
 
-    Public Shared Function ExtRRRRRRract_AutomaticBackup(ByVal filename As String, ByVal clearpassword As String) As Boolean
+    Public Shared Function Extract_AutomaticBackup(ByVal filename As String, ByVal clearpassword As String) As Boolean
         Dim _file As New IO.FileInfo(filename)
         ' Also overwrites the shared _zipfile until the next Initialize.
         _zipfile = filename

@@ -228,7 +228,7 @@ Public Module ConsultationsTests
         ' Modal doors: each dialog is seen, then closed.
         Dim seen As New List(Of String)
         Dim modal = New Dictionary(Of ToolStripItem, Type) From {
-            {c.mnuImprimer, GetType(PrintBox)}, {c.mnuFacture, GetType(Dialog1)}, {c.mnuDiagnostics, GetType(Manage_table_therapie)},
+            {c.mnuImprimer, GetType(PrintBox)}, {c.mnuFacture, GetType(DialogFacture)}, {c.mnuDiagnostics, GetType(Manage_table_therapie)},
             {c.mnuSaisieAbsence, GetType(AutocompleteSource)}, {c.mnuFileActive, GetType(Form_CleanFA)}, {c.mnuMigration, GetType(FormMigration)}}
         For Each door In modal
             Dialogs.Add(Function(f)

@@ -21,9 +21,9 @@ Public Module Documents
 
     ' The invoice door of the working window for patient 1; the dialog is filled by fill (default: all sessions).
     Private Proposed As String
-    Private Sub Invoice(Optional fill As Action(Of Dialog1) = Nothing, Optional cancel As Boolean = False)
+    Private Sub Invoice(Optional fill As Action(Of DialogFacture) = Nothing, Optional cancel As Boolean = False)
         Dialogs.Add(Function(f)
-                        Dim d = TryCast(f, Dialog1)
+                        Dim d = TryCast(f, DialogFacture)
                         If d Is Nothing Then Return False
                         Proposed = d.MaskedTextBox1.Text
                         If fill IsNot Nothing Then fill(d)

@@ -1,4 +1,4 @@
-Public Class Dialog1
+Public Class DialogFacture
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -10,7 +10,7 @@ Public Class Dialog1
         Me.Close()
     End Sub
 
-    Private Sub Dialog1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub DialogFacture_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         RadioDate.Text = langue.label(473)
         RadioAll.Text = langue.label(474)
         RadioNFacture.Text = langue.label(475)

@@ -1,4 +1,4 @@
-' Issue "backups": manual backup on closing, restore, automatic backup, splash, help and link menus, file association.
+' Manual backup on closing, restore, automatic backup, splash, help and link menus, file association.
 Imports System.Reflection
 
 Public Module Backups

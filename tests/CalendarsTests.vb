@@ -1,4 +1,4 @@
-' Issue #10: remote calendars (Outlook, Google, Dokiliko, ClicRDV) and the active-patients manager Form_CleanFA,
+' Remote calendars (Outlook, Google, Dokiliko, ClicRDV) and the active-patients manager Form_CleanFA,
 ' Outlook contacts, the questionnaire link window; against the stand-ins (stubs/Outlook, stubs/Google, stubs/Server).
 Imports Google.Apis.Auth.OAuth2.Responses
 Imports Google.Apis.Util.Store

@@ -1,4 +1,4 @@
-' Issue "clinical": DSM pickers and data.vca, diagnosis labels, DSM IV to 5 migration, therapy/diagnosis/origin lists, help popup.
+' DSM pickers and data.vca, diagnosis labels, DSM IV to 5 migration, therapy/diagnosis/origin lists, help popup.
 Public Module Clinical
     Const PATIENT As String = "INSERT INTO PatientNew (Nom, Prenom, Sexe, DateNaiss, TelPort, CodePost, CodeOrigine, DatePremConsult, MotifConsult, Actif, MainDiag, SubDiag, personnalite, therapie, mydiag) " &
         "VALUES ('DURAND', 'Alice', 'F', '1980-05-04 00:00:00', '0601020304', '75001', 'MT', '2024-01-10 00:00:00', 'Anxiété', 1, '{0}', '{1}', '{2}', 2, 1);"

@@ -1,4 +1,4 @@
-' Issue "Consultations": the working window — patient list, search, patient detail, favourites, doors.
+' The working window — patient list, search, patient detail, favourites, doors.
 Imports System.Drawing
 
 Public Module ConsultationsTests

@@ -1,4 +1,4 @@
-' Issue 7: documents through Word (its plain-text stand-in): Word detection, invoice, cheque deposit slip, document models.
+' Documents through Word (its plain-text stand-in): Word detection, invoice, cheque deposit slip, document models.
 Public Module Documents
 
     ' A practice file with the billing identity, the facture and remise models installed and one patient with three

@@ -1,4 +1,4 @@
-' Issue 9: the clinical-text editor (tit_editeur) opened from the working window, its presets,
+' The clinical-text editor (tit_editeur) opened from the working window, its presets,
 ' export, print, spell-check and the pasting of scored questionnaires.
 Imports System.Reflection
 

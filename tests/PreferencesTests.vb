@@ -1,4 +1,4 @@
-' Issue 5: the Options window (frmPreference), opened by Fichier > Options with a practice file open.
+' The Options window (frmPreference), opened by Fichier > Options with a practice file open.
 Imports VelriNix.SQL
 
 Public Module Preferences

@@ -1,4 +1,4 @@
-' Issue "Sessions": the consultation tab (notes, payment, absence), balance, fees, absences, printing a session note.
+' The consultation tab (notes, payment, absence), balance, fees, absences, printing a session note.
 Imports System.Drawing
 Imports System.Drawing.Printing
 

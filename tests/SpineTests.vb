@@ -1,4 +1,4 @@
-' Issue "spine": start, licence window, practice file life (new, open, check, close), about box.
+' Start, licence window, practice file life (new, open, check, close), about box.
 Public Module Spine
 
     ' The main window as the program starts it: MainForm is the default instance of frmMain.

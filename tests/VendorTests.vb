@@ -1,4 +1,4 @@
-' Issue 11: the vendor server (licence, update, questionnaires, scores) and the support mail, against stubs/Server.
+' The vendor server (licence, update, questionnaires, scores) and the support mail, against stubs/Server.
 Imports System.Xml.Linq
 
 Public Module Vendor

@@ -311,8 +311,8 @@ Public Class frmMain
         Dim Bdd As String = enigma.Decoding(My.Settings.CheminAcces)
         ' Both sibling names are built by replacing the last three characters. For example,
         ' "C:\Cab\dossier.vcb" gives "C:\Cab\dossier.mdb" and "C:\Cab\dossier.vcb".
-        Dim patterBdd_mdb As String = CStr(Bdd.Substring(0, Bdd.Length() - 3)) & "mdb"
-        Dim patterBdd_vcb As String = CStr(Bdd.Substring(0, Bdd.Length() - 3)) & "vcb"
+        Dim patterBdd_mdb As String = Bdd.Substring(0, Bdd.Length() - 3) & "mdb"
+        Dim patterBdd_vcb As String = Bdd.Substring(0, Bdd.Length() - 3) & "vcb"
         Dim mafilebidon As String = ""
         ' Returns False and deletes nothing when neither the stored file nor its .vcb sibling
         ' exists.
@@ -929,7 +929,7 @@ Public Class frmMain
         If Bdd.Length < 4 Then Exit Sub
         ' Drops four characters (the dot and extension) and appends "_dossiers\". For example,
         ' "C:\Cab\cabinet.mdb" gives "C:\Cab\cabinet_dossiers\".
-        Dim RepertoireDossier As String = CStr(Bdd.Substring(0, Bdd.Length() - 4)) & "_dossiers" & IO.Path.DirectorySeparatorChar
+        Dim RepertoireDossier As String = Bdd.Substring(0, Bdd.Length() - 4) & "_dossiers" & IO.Path.DirectorySeparatorChar
 
         ' mise à jour 15/10/2015 Barre d'etat.
         Console.WriteLine(RepertoireDossier)

@@ -57,22 +57,22 @@ Public Class settings
                 ' All six templates must be in the installation folder, whatever type was asked
                 ' for. Only the first missing one is reported, in the order dossier, facture,
                 ' attestation, relance, consentement, remise, and nothing is copied.
-                MsgBox("Le modèle " + namefileDossier + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Modèle absent")
+                MsgBox("Le modèle " + namefileDossier + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Modèle absent")
                 Return
             ElseIf My.Computer.FileSystem.FileExists(namefileFactureModele) = False Then
-                MsgBox("Le modèle " + namefileFacture + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Modèle absent")
+                MsgBox("Le modèle " + namefileFacture + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Modèle absent")
                 Return
             ElseIf My.Computer.FileSystem.FileExists(namefileAttestationModele) = False Then
-                MsgBox("Le modèle " + namefileAttestation + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Modèle absent")
+                MsgBox("Le modèle " + namefileAttestation + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Modèle absent")
                 Return
             ElseIf My.Computer.FileSystem.FileExists(namefileRelanceModele) = False Then
-                MsgBox("Le modèle " + namefileRelance + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Modèle absent")
+                MsgBox("Le modèle " + namefileRelance + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Modèle absent")
                 Return
             ElseIf My.Computer.FileSystem.FileExists(namefileConsentementModele) = False Then
-                MsgBox("Le modèle " + namefileConsentement + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Modèle absent")
+                MsgBox("Le modèle " + namefileConsentement + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Modèle absent")
                 Return
             ElseIf My.Computer.FileSystem.FileExists(namefileReMiseModele) = False Then
-                MsgBox("Le modèle " + namefileRemise + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Modèle absent")
+                MsgBox("Le modèle " + namefileRemise + " n'est pas installé. " + vbCrLf + "Veuillez réinstaller l'application.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Modèle absent")
                 Return
             End If
 
@@ -110,7 +110,7 @@ Public Class settings
                 Case Else
                     ' Keywords must match exactly. Anything else stops here with no copy and no
                     ' setting change.
-                    MsgBox("Vous devez indiquer le type de document modèle !", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Erreur Développement")
+                    MsgBox("Vous devez indiquer le type de document modèle !", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Erreur Développement")
                     Return
 
             End Select
@@ -123,7 +123,7 @@ Public Class settings
 
                 ' si le modèle existe, on propose à L'utilisateur de le remplacer
 
-                answer = MsgBox("Le modèle " + type + " est déjà installé, voulez vous le remplacer ?", CType(MsgBoxStyle.YesNo, MsgBoxStyle), "Installation du modèle par défaut")
+                answer = MsgBox("Le modèle " + type + " est déjà installé, voulez vous le remplacer ?", MsgBoxStyle.YesNo, "Installation du modèle par défaut")
 
                 If answer = MsgBoxResult.Yes Then
 
@@ -138,9 +138,9 @@ Public Class settings
                         ' on update SVP avec son lien dans le répertoire windows
 
                         SetValue_settings(settingVariable, type, "Chemin")
-                        MsgBox("Le modèle " + type + " a été installé dans votre dossier.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Information, MsgBoxStyle), "Installation du modèle réussie")
+                        MsgBox("Le modèle " + type + " a été installé dans votre dossier.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Installation du modèle réussie")
                     Else
-                        MsgBox("Le modèle n'a pas pu être copié.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, MsgBoxStyle), "Dossier en lecture seule")
+                        MsgBox("Le modèle n'a pas pu être copié.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Dossier en lecture seule")
                     End If
 
                 Else
@@ -158,9 +158,9 @@ Public Class settings
                     ' on update avec son lien dans le répertoire windows
 
                     SetValue_settings(settingVariable, type, "Chemin")
-                    MsgBox("Le modèle " + type + " a été installé dans votre dossier.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Information, MsgBoxStyle), "Installation du modèle réussie")
+                    MsgBox("Le modèle " + type + " a été installé dans votre dossier.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Installation du modèle réussie")
                 Else
-                    MsgBox("Le modèle n'a pas pu être copié.", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, MsgBoxStyle), "Dossier en lecture seule")
+                    MsgBox("Le modèle n'a pas pu être copié.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Dossier en lecture seule")
                 End If
             End If
 
@@ -204,7 +204,7 @@ Public Class settings
                 filename = completePathName(GetValue_settings("filenameRemise"))
 
             Case Else
-                MsgBox("Vous devez indiquer le type de document modèle !", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Erreur Développement")
+                MsgBox("Vous devez indiquer le type de document modèle !", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Erreur Développement")
                 Return ""
 
         End Select
@@ -276,14 +276,14 @@ Public Class settings
                     Return True
 
                 Case Else
-                    MsgBox("Vous devez indiquer le type de document modèle !", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Erreur Développement")
+                    MsgBox("Vous devez indiquer le type de document modèle !", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Erreur Développement")
                     Return False
 
             End Select
 
         Catch ex As Exception
 
-            MsgBox("L'erreur " + ex.Message + " est survenue. Contactez l'assistance technique", CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Assistance Technique")
+            MsgBox("L'erreur " + ex.Message + " est survenue. Contactez l'assistance technique", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Assistance Technique")
             Return False
 
         End Try

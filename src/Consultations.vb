@@ -310,7 +310,6 @@ Public Class Consultations
                 End With
             End If
         Next
-        ProgressBarConsultation.Value = 0       ' Favoris counts up from 0; Form_CleanFA leaves the bar full
         Favoris.datagridview(dgvPatients)
         bNav = False
 

@@ -92,6 +92,7 @@ Public Class Favoris
         Consultations.ProgressBarConsultation.Visible = True
         Consultations.ProgressBarConsultation.Minimum = 0
         Consultations.ProgressBarConsultation.Maximum = dgv.Rows.Count
+        Consultations.ProgressBarConsultation.Value = 0
 
         Dim idpatient As Integer
         Dim j As Integer

@@ -1,9 +1,4 @@
 Public Class ManualBackup
-    ''' <summary>
-    ''' Computed each time the dialog loads, so reopening it later in the same session shows the
-    ''' current count.
-    ''' </summary>
-    Shared joursdepuisbackup As Long
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -38,8 +33,9 @@ Public Class ManualBackup
             RichTextBox1.Rtf = langue.label(553)
         Else
             ' The day count goes between cas1 and cas2; VB does not escape backslashes, so both
-            ' are raw RTF.
-            joursdepuisbackup = DateDiff(DateInterval.Day, My.Settings.LastDateBackup, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+            ' are raw RTF. It is computed on each load, so reopening the dialog later in the same
+            ' session shows the current count.
+            Dim joursdepuisbackup As Long = DateDiff(DateInterval.Day, My.Settings.LastDateBackup, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
             RichTextBox1.Rtf = cas1 & joursdepuisbackup.ToString & cas2
         End If
 

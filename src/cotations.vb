@@ -726,12 +726,12 @@ Public Class cotations
                     ' Five subscales of five items each, covering items 1 to 25 exactly once. An
                     ' answer of 3 or more quotes the item under its subscale.
                     Select Case no
-                        Case 3, 5, 9, 14, 21
+                        Case 8, 15, 16, 18, 19
                             Motivationcrt += j
                             If j >= 3 Then
                                 strMotiv += "  - " + ID_16_item(no) + "\par "
                             End If
-                        Case 8, 15, 16, 18, 19
+                        Case 3, 5, 9, 14, 21
                             ResolutionPbscrt += j
                             If j >= 3 Then
                                 strRes += "  - " + ID_16_item(no) + "\par "
@@ -2181,11 +2181,19 @@ Public Class cotations
     End Function
 
     ''' <summary>
-    ''' Maps answers 8, 7, 6, 5 to 1, 2, 3, 4.
+    ''' Maps answers 1 to 8 to 8 down to 1.
     ''' </summary>
     Shared Function Inverse_question_msp25(score As Integer) As Integer
         Dim inverse_score As Integer
         Select Case score
+            Case 1
+                inverse_score = 8
+            Case 2
+                inverse_score = 7
+            Case 3
+                inverse_score = 6
+            Case 4
+                inverse_score = 5
             Case 8
                 inverse_score = 1
             Case 7

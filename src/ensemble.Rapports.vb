@@ -166,7 +166,8 @@ Partial Public Class ensemble
                             ' 120 and flags the row.
                             If intdevis <> INT_CH + INT_ES + INT_CB + INT_VB + INT_PP + INT_AU + INT_CPAM Then ON_vérifie = " INCOHERENT !! " : verif = False Else ON_vérifie = " COHERENT "
                             total += intdevis
-                            line = " X "
+                            ' Only an incoherent row gets the X that the closing message asks to look for.
+                            line = If(ON_vérifie = " COHERENT ", "", " X ")
                             ' The column order here is name, CH, CB, VB, PP, AU, ES, CPAM, total,
                             ' NP, check, marker. The visibility indices set after binding depend
                             ' on this order.
@@ -245,7 +246,7 @@ Partial Public Class ensemble
         End Try
 
         If verif = False Then
-            MsgBox("VelriNix a détecté une erreur dans le tableau." & vbCrLf & "Cherchez les X dans la colonne [Vérifié].", MsgBoxStyle.Exclamation, "Livre de recettes")
+            MsgBox("VelriNix a détecté une erreur dans le tableau." & vbCrLf & "Cherchez les X dans la colonne [Rapprochée].", MsgBoxStyle.Exclamation, "Livre de recettes")
         End If
         Cursor.Current = Cursors.Default
     End Sub

@@ -428,8 +428,6 @@ Partial Public Class ensemble
 
                 If MsgBox("L'exportation se fera sur la période sélectionnée : du " & Format(Choix_date2.Value, "Short Date") & " au " & Format(Choix_date1.Value, "Short Date") & " inclu.", vbOKCancel, "Période d'exportation") = MsgBoxResult.Cancel Then
                     Exit Sub
-                Else
-                    My.Settings.LastQif = Choix_date1.Value
                 End If
             End If
         End If

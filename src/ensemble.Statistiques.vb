@@ -224,6 +224,7 @@ Partial Public Class ensemble
             .Rows.Add(anencours, nb(1), nb(2), nb(3), nb(4), nb(5), nb(6), nb(7), nb(8), nb(9), nb(10), nb(11), nb(12), nbtot.ToString)
             .AutoResizeColumns()
         End With
+        Return True
 
     End Function
 
@@ -451,6 +452,7 @@ Partial Public Class ensemble
         ensemble.BtnAbsent.Text &= vbCrLf & "Le tableau ci-contre donne le pourcentage de patients ayant suivi une ou plusieurs séances." & vbCrLf
 
         ensemble.BtnAbsent.Text &= prompt
+        Return True
 
     End Function
 

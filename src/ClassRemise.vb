@@ -18,7 +18,8 @@ Public Class ClassRemise
             clw.AtteindreSignet("reference", ClassVelriNix.GetReference)
             ' The date in the culture's short form, without the time.
             clw.AtteindreSignet("date", "Générée le " + Now.ToShortDateString)
-            clw.CreerTableauRemise("brouillard", dts_cheques)
+            ' A table left half filled is not saved: the export reports the failure.
+            If Not clw.CreerTableauRemise("brouillard", dts_cheques) Then Return False
 
 
             ' The reference becomes the file name, and the folder is opened after saving.

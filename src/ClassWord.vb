@@ -154,8 +154,8 @@ Partial Class ClassWord
                     ' written at the montant_total bookmark after the table.
                     Somme = Somme + ClassVelriNix.StringToInteger(IDTUTEUR)
 
-                    ' Column 6 must hold at least 10 characters or Substring throws and the rest
-                    ' of the table is left unfilled.
+                    ' Column 6 must hold at least 10 characters or Substring throws, the rest of
+                    ' the table is left unfilled and False is returned.
                     _MonTableau.Cell(i + 1, 1).Range.Text = NomDocToP.Substring(0, 10)
                     _MonTableau.Cell(i + 1, 2).Range.Text = Nom
                     _MonTableau.Cell(i + 1, 3).Range.Text = SommeValueCheque
@@ -168,6 +168,8 @@ Partial Class ClassWord
             End If
             Return True
         Catch ex As Exception
+            ClassVelriNix.log("Remise : le tableau des chèques n'a pas pu être rempli. Erreur : " & ex.Message)
+            Return False
         End Try
     End Function
 

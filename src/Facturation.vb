@@ -105,7 +105,7 @@ Public Class Facturation
 
         If editeFacture(SQL_consultation, SQL_Client, DialogFacture.MaskedTextBox1.Text()) Then
             settings.SetValue_settings("NoFacture", DialogFacture.MaskedTextBox1.Text(), "")
-            If setFacture(idPatient, DialogFacture.MaskedTextBox1.Text()) = False Then
+            If setFacture(idPatient, DialogFacture.MaskedTextBox1.Text(), test.Tables(0)) = False Then
                 Console.WriteLine("Le numéro de facture n'a pas pu être enregistré, consultation.vb l.2847")
             End If
             Return True
@@ -115,14 +115,14 @@ Public Class Facturation
 
     End Function
 
-    Public Shared Function setFacture(patientid As Integer, noFacture As Integer) As Boolean
-        Dim [when] = getwhen(patientid)
-        If [when] <> "" Then
-            Dim str = "update ConsultationNew set NumCompte=" & noFacture & " where patientID=" & patientid & " and " + [when]
-            Return SQL.connex_Action(str)
-        Else
-            Return False
-        End If
+    ''' <summary>
+    ''' Writes the invoice number on each invoiced consultation (the rows of seances, by their date).
+    ''' </summary>
+    Public Shared Function setFacture(patientid As Integer, noFacture As Integer, seances As DataTable) As Boolean
+        setFacture = seances.Rows.Count > 0
+        For Each seance As DataRow In seances.Rows
+            setFacture = Consultations.Executer("update ConsultationNew set NumCompte=? where patientID=? and DateConsult=?", noFacture, patientid, seance("DateConsult")) And setFacture
+        Next
     End Function
 
     Public Shared Function getwhen(patientid As Integer) As String

@@ -52,6 +52,7 @@ Public Module Documents
         Check(doc.Contains("FACTURE N° 1") And doc.Contains("Cabinet Lune") And doc.Contains("SIREN : 123456789") And doc.Contains("5 rue Basse"), "identity and patient: " & doc)
         Check(doc.Contains("Total (3 séances)") And doc.Contains("non réglé") And doc.Contains("55 " & ClassVelriNix.devise), "sessions table: " & doc)
         Check(settings.GetValue_settings("NoFacture") = "1", "NoFacture stored")
+        Check(Consultations.Lire("SELECT count(*) FROM ConsultationNew WHERE PatientID=? AND NumCompte=?", 1, "1") = "3", "number on the 3 invoiced sessions")
         ClosePracticeFile()
     End Sub
 

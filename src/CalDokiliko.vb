@@ -26,8 +26,9 @@ Public Class CalDokiliko
             Dim jlist = New List(Of JToken)(rep.Children)
             Dim resultat As String = ""
 
-            ' Patients are appended without clearing caleventsDistant, each as lastname then
-            ' firstname.
+            ' The list is cleared first, as the other calendars do, then each patient is added as
+            ' lastname then firstname.
+            caleventsDistant.Clear()
             For Each item As JProperty In jlist
                 item.CreateReader()
 

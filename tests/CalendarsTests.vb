@@ -159,6 +159,8 @@ Public Module Calendars
         Try
             SaveDokiliko("s3cret")
             Check(Global.VelriNix.CalDokiliko.geteventClicRDV(1), "connection test succeeds")
+            Dim once = ClassVelriNix.caleventsDistant.Count
+            Check(Global.VelriNix.CalDokiliko.geteventClicRDV(1) And ClassVelriNix.caleventsDistant.Count = once, "a second test lists each patient once")
             Dim listed = FileActive()
             Check(listed.SequenceEqual({"Leroy Eva", "Martin Marie"}), "booked within 80 days (Durand at 50) not listed: " & String.Join(", ", listed))
         Finally

@@ -542,7 +542,7 @@ Public Class tit_editeur
                 bTailleAppliquee = False
             Else
                 recuperer_style_selection()
-                oStyle_selection.taille = CInt(cboTaille.Text)
+                oStyle_selection.taille = CSng(cboTaille.Text)
                 recreer_style_selection()
                 bTailleAppliquee = True
                 mettre_a_jour_barre_outil()
@@ -1104,9 +1104,9 @@ Public Class tit_editeur
         Try
             Dim index As Integer
             sTailleselectionnee = oStyle_selection.taille
-            ' A size missing from the list, for example 7.5, is written into the combo text. That
-            ' raises TextChanged, which applies CInt(7.5) = 8.
-            index = Me.cboTaille.FindString(sTailleselectionnee.ToString)
+            ' A size missing from the list, for example 7 or 7.5, is written into the combo text.
+            ' That raises TextChanged, which applies the same size again.
+            index = Me.cboTaille.FindStringExact(sTailleselectionnee.ToString)
 
             If index = -1 Then
                 'répercuter dans le texte sur new option
@@ -1882,11 +1882,13 @@ Public Class tit_editeur
         'si il reste des caractères à imprimer, on rajoute une nouvelle page
         If m_nFirstCharOnPage < titRichTxtCtrl.Text.Length Then
             ' Pages continue while the next start index is short of the text length.
-            ' m_nFirstCharOnPage and ipage keep their values after the last page.
             ipage += 1
             e.HasMorePages = True
         Else
             e.HasMorePages = False
+            ' After the last page the next preview or print starts again at page 1.
+            m_nFirstCharOnPage = 0
+            ipage = 1
         End If
 
     End Sub

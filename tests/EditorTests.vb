@@ -116,6 +116,16 @@ Public Module Editor
         CloseAll(ed)
     End Sub
 
+    <Fact> Public Sub SizeBoxFollowsTheCaretWithoutResizing()
+        Dim ed = Edit(Anamnese(OpenPatient("tailles", 1)))
+        Dim t = ed.titRichTxtCtrl
+        ' Mono's RichTextBox keeps whole sizes only (\fs15 reads as 7): 7 points, a size the list lacks.
+        t.Rtf = "{\rtf1{\fonttbl{\f0 DejaVu Sans;}}\f0\fs14 petit\par}"
+        t.Select(0, 5)
+        Check(ed.cboTaille.Text = "7" And t.SelectionFont.Size = 7, $"size {ed.cboTaille.Text} kept: {t.SelectionFont.Size}")
+        CloseAll(ed)
+    End Sub
+
     <Fact> Public Sub PresetCustomisedThenInserted()
         Dim ed = Edit(Anamnese(OpenPatient("presets", 1)))
         Check(Not ed.Preset1ToolStripMenuItem.Available, "no preset1 yet")
@@ -238,6 +248,8 @@ Public Module Editor
         Check(Score(40, Replies(91, 3, 1, 5, 7, 1)).Contains("Recherche de la minceur : 5 "), "eating disorders inventory: item 1 reversed, item 7 direct")
         Dim epq = Score(11, Replies(100, 1, 24, 0, 33, 0, 47, 0))
         Check(epq.Contains("'psychoticisme' = 13 ") And epq.Contains("'extraversion'  = 23 "), "EPQ-R: items 24, 33, 47 reversed extraversion")
+        Check(Score(47, Replies(25, 1, 14, 1)).Contains("Résultat : 32 "), "MSP-25: item 14 answered 1 counts 8")
+        Check(Score(16, Replies(25, 0, 3, 4)).Contains("aide à résoudre les problèmes : \b0 4/25"), "why worry: item 3 is problem solving")
     End Sub
 
 End Module

@@ -36,7 +36,8 @@ Public Class FormMigration
 
         Dim NombrePatients As Integer = SQL.read("select count(*) from patientnew")
 
-        Dim TableImport As DataSet = SQL.connex("select patientid, nom, prenom from patientnew")
+        ' The three codes are read as well, so that a failed run can put them back.
+        Dim TableImport As DataSet = SQL.connex("select patientid, nom, prenom, MainDiag, subdiag, personnalite from patientnew")
 
         Dim patientid As Integer
         Dim infos_patient_erreur As String = ""
@@ -49,8 +50,8 @@ Public Class FormMigration
         ProgressBar_MigrationDSM.Minimum = 0
         ProgressBar_MigrationDSM.Value = 0
 
-        ' Updates are written patient by patient as the loop goes. On failure, the rows before the
-        ' failing patient keep their converted codes.
+        ' Updates are written patient by patient as the loop goes. On failure, every patient gets
+        ' back the codes read above, so a new run starts again from old-edition keys only.
         Try
             For i = 0 To TableImport.Tables(0).Rows.Count - 1
                 ' The bar is incremented before the row is processed, so it reaches Maximum as the
@@ -86,6 +87,9 @@ Public Class FormMigration
             ' value computed for them.
             ClassVelriNix.log("Erreur sur le patient " + infos_patient_erreur + " (ID n°" + patientid.ToString + ") Valeur de CleDSM5 : " + clediag.ToString)
             ClassVelriNix.log("------------------------")
+            For Each ligne As DataRow In TableImport.Tables(0).Rows
+                Consultations.Executer("UPDATE patientnew set MainDiag=?, Subdiag=?, personnalite=? WHERE patientid=?", ligne(3), ligne(4), ligne(5), ligne(0))
+            Next
             ' False leaves the setting untouched and leads the caller to ask for the error log.
             Return False
         End Try

@@ -148,7 +148,8 @@ Public Class Navigateur
 
     Private Sub ModifObjet()
         ' Filling runs only when the first table has at least one row. Otherwise the four
-        ' navigation buttons are disabled and the controls keep their previous text.
+        ' navigation buttons, where there are any, are disabled and the controls keep their
+        ' previous text.
         If DtsNav.Tables(0).Rows.Count <> 0 Or DtsNav.Tables(0).Rows.Count = 1 Then
 
             Dim ind As Integer
@@ -219,7 +220,7 @@ Public Class Navigateur
                 End If
 
             Next
-        Else
+        ElseIf mode <> "SansBouton" Then
 
             BtnPrem.Enabled = False
             BtnDern.Enabled = False
